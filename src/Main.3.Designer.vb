@@ -1,0 +1,54 @@
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents KeyNext As System.Windows.Forms.Label
+    Friend WithEvents KeyPrev As System.Windows.Forms.Label
+    Friend WithEvents KeySave As System.Windows.Forms.Label
+    Friend WithEvents KeyDelete As System.Windows.Forms.Label
+    Friend WithEvents KeyRecall As System.Windows.Forms.Label
+    Friend WithEvents KeyTime As System.Windows.Forms.Label
+    Friend WithEvents KeyEnter As System.Windows.Forms.Label
+    Friend WithEvents Status1 As System.Windows.Forms.Label
+    Friend WithEvents ChannelStatus As System.Windows.Forms.Label
+    Friend WithEvents Status2 As System.Windows.Forms.Label
+    Friend WithEvents Status3 As System.Windows.Forms.Label
+    Friend WithEvents Status4 As System.Windows.Forms.Label
+    Friend WithEvents Status5 As System.Windows.Forms.Label
+    Friend WithEvents Status6 As System.Windows.Forms.Label
+    Friend WithEvents Status7 As System.Windows.Forms.Label
+    Friend WithEvents Status8 As System.Windows.Forms.Label
+    Friend WithEvents Status9 As System.Windows.Forms.Label
+    Friend WithEvents Status10 As System.Windows.Forms.Label
+    Friend WithEvents Status11 As System.Windows.Forms.Label
+    Friend WithEvents Status12 As System.Windows.Forms.Label
+    Friend WithEvents Status13 As System.Windows.Forms.Label
+    Friend WithEvents Status14 As System.Windows.Forms.Label
+    Friend WithEvents Status15 As System.Windows.Forms.Label
+    Friend WithEvents MasterLabel As System.Windows.Forms.Label
+    Friend WithEvents StatusM As System.Windows.Forms.Label
+    Friend WithEvents StatusCQ As System.Windows.Forms.Label
+    Friend WithEvents StatusPQ As System.Windows.Forms.Label
+    Friend WithEvents StatusNQ As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents Timer3 As System.Windows.Forms.Timer
+    Friend WithEvents KeyExit As System.Windows.Forms.Label
+    Friend WithEvents StatusDMX As System.Windows.Forms.Label
+    Friend WithEvents StatusSeq As System.Windows.Forms.Label
+    Friend WithEvents KeyBlack As System.Windows.Forms.Label
+    Friend WithEvents CHLabelM As System.Windows.Forms.Label
+    Friend WithEvents CHLabel1 As System.Windows.Forms.Label
+    Friend WithEvents CHLabel2 As System.Windows.Forms.Label
+    Friend WithEvents CHLabel3 As System.Windows.Forms.Label
+    Friend WithEvents CHLabel4 As System.Windows.Forms.Label
+    Friend WithEvents CHLabel5 As System.Windows.Forms.Label
+    Friend WithEvents CHLabel6 As System.Windows.Forms.Label
+    Friend WithEvents CHLabel7 As System.Windows.Forms.Label
+    Friend WithEvents CHLabel8 As System.Windows.Forms.Label
+    Friend WithEvents CHLabel10 As System.Windows.Forms.Label
+    Friend WithEvents CHLabel9 As System.Windows.Forms.Label
+    Friend WithEvents CHLabel11 As System.Windows.Forms.Label
+End Class
