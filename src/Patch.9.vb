@@ -505,8 +505,8 @@ Partial Public Class Patch
 
     ''' <summary>
     ''' Resets every command and bump shortcut to fixed keys, writing each one to [Shortcuts]. The
-    ''' strings are Keys names ("Return", "Escape", "PageUp"), the same form the KeyUp handlers
-    ''' store, so CheckValues can match them later.
+    ''' strings are Keys names ("Escape"; Return and PageUp as KeyData.ToString names them here), the
+    ''' same form the KeyUp handlers store, so CheckValues can match them later.
     ''' </summary>
     Private Sub btnKeyboardDefault_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnKeyboardDefault.Click
         txtRecall.Text = "R"
@@ -527,8 +527,8 @@ Partial Public Class Patch
         INIAccess.INIWrite(App_Path() & "Settings.ini", "Shortcuts", "Yes", "Y")
         txtNo.Text = "N"
         INIAccess.INIWrite(App_Path() & "Settings.ini", "Shortcuts", "No", "N")
-        txtEnter.Text = "Return"
-        INIAccess.INIWrite(App_Path() & "Settings.ini", "Shortcuts", "Enter", "Return")
+        txtEnter.Text = Keys.Return.ToString()
+        INIAccess.INIWrite(App_Path() & "Settings.ini", "Shortcuts", "Enter", txtEnter.Text)
         txtNext.Text = "Right"
         INIAccess.INIWrite(App_Path() & "Settings.ini", "Shortcuts", "Next", "Right")
         txtPrev.Text = "Left"
@@ -549,7 +549,7 @@ Partial Public Class Patch
         txtBump12.Text = "F12"
         txtBump13.Text = "Insert"
         txtBump14.Text = "Home"
-        txtBump15.Text = "PageUp"
+        txtBump15.Text = Keys.PageUp.ToString()
 
         INIAccess.INIWrite(App_Path() & "Settings.ini", "Shortcuts", "Bump1", "F1")
         INIAccess.INIWrite(App_Path() & "Settings.ini", "Shortcuts", "Bump2", "F2")
@@ -565,7 +565,7 @@ Partial Public Class Patch
         INIAccess.INIWrite(App_Path() & "Settings.ini", "Shortcuts", "Bump12", "F12")
         INIAccess.INIWrite(App_Path() & "Settings.ini", "Shortcuts", "Bump13", "Insert")
         INIAccess.INIWrite(App_Path() & "Settings.ini", "Shortcuts", "Bump14", "Home")
-        INIAccess.INIWrite(App_Path() & "Settings.ini", "Shortcuts", "Bump15", "PageUp")
+        INIAccess.INIWrite(App_Path() & "Settings.ini", "Shortcuts", "Bump15", txtBump15.Text)
 
         ' The Main maps are copied from the boxes only after all boxes were set above, so they
         ' hold the same strings just written to the INI.

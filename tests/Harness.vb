@@ -28,7 +28,7 @@ Public Module Harness
                                      Catch ex As Exception
                                          Failure = ex
                                      Finally
-                                         For Each Open As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                         For Each Open As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
                                              Open.Dispose()
                                          Next
                                      End Try
@@ -94,6 +94,65 @@ Public Module Harness
             Text &= "Ch" & Ch & "=" & If(Ch <= Levels.Length, Levels(Ch - 1), "00") & vbLf
         Next
         Return Text & "Time=" & Time & vbLf & "Name=" & Name & vbLf
+    End Function
+
+    ''' <summary>
+    ''' Settings.ini with a 1 to 1 patch (submaster N drives DMX channel N at full), the shortcuts
+    ''' the tests press, and Extra.
+    ''' </summary>
+    Public Function Settings(Optional ByVal Extra As String = "") As String
+        Dim Text As String = "[Shortcuts]" & vbLf & "Recall=R" & vbLf & "Enter=" & Keys.Return.ToString() & vbLf & "Bump1=F1" & vbLf
+        For N As Integer = 1 To 15
+            Text &= "[Submaster" & N & "]" & vbLf & "Channel0=" & N & vbLf & "Percent0=1" & vbLf
+        Next
+        Return Text & Extra
+    End Function
+
+    ''' <summary>
+    ''' Answers the dialogs that the next steps open, in turn: for a message box the button to
+    ''' press; for a dialog that asks for text (InputBox, a file dialog) the text, then its first
+    ''' button (OK, Open, Save).
+    ''' </summary>
+    Public Sub Answer(ByVal ParamArray Replies() As String)
+        Dim Queue As New Queue(Of String)(Replies)
+        Dim Ticker As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler Ticker.Tick, Sub()
+                                    Dim Dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(Open) Open.Modal)
+                                    If Dialog Is Nothing OrElse Queue.Count = 0 Then Exit Sub
+                                    Dim Reply As String = Queue.Dequeue()
+                                    If Queue.Count = 0 Then Ticker.Stop()
+                                    Dim Buttons = Controls(Dialog).OfType(Of Button)()
+                                    Dim Pressed As Button = Buttons.FirstOrDefault(Function(Key) Key.Text.Replace("&", "") = Reply)
+                                    If Pressed Is Nothing Then
+                                        Controls(Dialog).First(Function(Box) TypeOf Box Is TextBox OrElse TypeOf Box Is ComboBox).Text = Reply
+                                        Pressed = Buttons.First()
+                                    End If
+                                    Pressed.PerformClick()
+                                End Sub
+        Ticker.Start()
+    End Sub
+
+    Private Function Controls(ByVal Parent As Control) As IEnumerable(Of Control)
+        Return Parent.Controls.Cast(Of Control)().SelectMany(Function(Child) {Child}.Concat(Controls(Child)))
+    End Function
+
+    ''' <summary>
+    ''' Drags a fader knob by its middle to the given Top, with the mouse pointer, as a person does.
+    ''' </summary>
+    Public Sub Drag(ByVal Knob As Control, ByVal Top As Integer)
+        Dim Grip As New Drawing.Point(Knob.Width \ 2, Knob.Height \ 2)
+        Cursor.Position = Knob.PointToScreen(Grip)
+        Raise(Knob, "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, Grip.X, Grip.Y, 0))
+        Cursor.Position = Knob.Parent.PointToScreen(New Drawing.Point(Knob.Left + Grip.X, Top + Grip.Y))
+        Raise(Knob, "MouseMove", New MouseEventArgs(MouseButtons.Left, 0, Grip.X, Grip.Y, 0))
+        Raise(Knob, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, Grip.X, Grip.Y, 0))
+    End Sub
+
+    ''' <summary>
+    ''' The levels of the last frame sent to DMX device 0.
+    ''' </summary>
+    Public Function Frame() As Integer()
+        Return Read("DMX0.txt").Split(" "c).Select(Function(Level) CInt(Level)).ToArray()
     End Function
 
     Public Function Read(ByVal Name As String) As String

@@ -14,7 +14,7 @@ Public Class StartTest
                         Assert.Contains("1  One", Main.StatusSeq.Text)
                         Assert.Contains("-End of Show-", Main.StatusSeq.Text)
                         Assert.Contains("[Black]", Harness.Read("CueList.cue"))
-                        Assert.True(Harness.WaitFor(Function() Main.StatusDMX.Text = "SENDING DMX", 5))
+                        Assert.True(Harness.WaitFor(Function() Main.StatusDMX.Text = "SENDING DMX"))
                     End Sub)
     End Sub
 
