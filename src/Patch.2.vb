@@ -147,7 +147,6 @@ Partial Public Class Patch
                     Else
                         SubPerc1(SubArr1.IndexOf(CurrentDouble(I))) = 0
                     End If
-                    UpdateStatus()
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 2" Then
                 If Not SubArr2.Contains(CurrentDouble(I)) Then
@@ -163,7 +162,6 @@ Partial Public Class Patch
                     Else
                         SubPerc2(SubArr2.IndexOf(CurrentDouble(I))) = 0
                     End If
-                    UpdateStatus()
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 3" Then
                 If Not SubArr3.Contains(CurrentDouble(I)) Then
@@ -179,7 +177,6 @@ Partial Public Class Patch
                     Else
                         SubPerc3(SubArr3.IndexOf(CurrentDouble(I))) = 0
                     End If
-                    UpdateStatus()
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 4" Then
                 If Not SubArr4.Contains(CurrentDouble(I)) Then
@@ -195,7 +192,6 @@ Partial Public Class Patch
                     Else
                         SubPerc4(SubArr4.IndexOf(CurrentDouble(I))) = 0
                     End If
-                    UpdateStatus()
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 5" Then
                 If Not SubArr5.Contains(CurrentDouble(I)) Then
@@ -211,7 +207,6 @@ Partial Public Class Patch
                     Else
                         SubPerc5(SubArr5.IndexOf(CurrentDouble(I))) = 0
                     End If
-                    UpdateStatus()
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 6" Then
                 If Not SubArr6.Contains(CurrentDouble(I)) Then
@@ -227,7 +222,6 @@ Partial Public Class Patch
                     Else
                         SubPerc6(SubArr6.IndexOf(CurrentDouble(I))) = 0
                     End If
-                    UpdateStatus()
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 7" Then
                 If Not SubArr7.Contains(CurrentDouble(I)) Then
@@ -243,7 +237,6 @@ Partial Public Class Patch
                     Else
                         SubPerc7(SubArr7.IndexOf(CurrentDouble(I))) = 0
                     End If
-                    UpdateStatus()
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 8" Then
                 If Not SubArr8.Contains(CurrentDouble(I)) Then
@@ -259,7 +252,6 @@ Partial Public Class Patch
                     Else
                         SubPerc8(SubArr8.IndexOf(CurrentDouble(I))) = 0
                     End If
-                    UpdateStatus()
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 9" Then
                 If Not SubArr9.Contains(CurrentDouble(I)) Then
@@ -275,7 +267,6 @@ Partial Public Class Patch
                     Else
                         SubPerc9(SubArr9.IndexOf(CurrentDouble(I))) = 0
                     End If
-                    UpdateStatus()
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 10" Then
                 If Not SubArr10.Contains(CurrentDouble(I)) Then
@@ -291,7 +282,6 @@ Partial Public Class Patch
                     Else
                         SubPerc10(SubArr10.IndexOf(CurrentDouble(I))) = 0
                     End If
-                    UpdateStatus()
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 11" Then
                 If Not SubArr11.Contains(CurrentDouble(I)) Then
@@ -307,7 +297,6 @@ Partial Public Class Patch
                     Else
                         SubPerc11(SubArr11.IndexOf(CurrentDouble(I))) = 0
                     End If
-                    UpdateStatus()
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 12" Then
                 If Not SubArr12.Contains(CurrentDouble(I)) Then
@@ -323,7 +312,6 @@ Partial Public Class Patch
                     Else
                         SubPerc12(SubArr12.IndexOf(CurrentDouble(I))) = 0
                     End If
-                    UpdateStatus()
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 13" Then
                 If Not SubArr13.Contains(CurrentDouble(I)) Then
@@ -339,7 +327,6 @@ Partial Public Class Patch
                     Else
                         SubPerc13(SubArr13.IndexOf(CurrentDouble(I))) = 0
                     End If
-                    UpdateStatus()
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 14" Then
                 If Not SubArr14.Contains(CurrentDouble(I)) Then
@@ -355,7 +342,6 @@ Partial Public Class Patch
                     Else
                         SubPerc14(SubArr14.IndexOf(CurrentDouble(I))) = 0
                     End If
-                    UpdateStatus()
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 15" Then
                 If Not SubArr15.Contains(CurrentDouble(I)) Then
@@ -371,7 +357,6 @@ Partial Public Class Patch
                     Else
                         SubPerc15(SubArr15.IndexOf(CurrentDouble(I))) = 0
                     End If
-                    UpdateStatus()
                 End If
             End If
             ' This runs for every parsed channel, even one that was only re-levelled on the same

@@ -44,16 +44,12 @@ Partial Public Class Patch
                             INIAccess.INIDelete(App_Path() + "CueList.cue", CStr(i))
                         Next
                     Else
-                        For i = 0 To x.GetUpperBound(0)
-                            If Not IsNumeric(x(i)) Then
-                                MsgBox("Invalid entry, please ensure that the entry is a numeric value.")
-                                ToolStriptxtDelete.Text = ""
-                                Exit Sub
-                            End If
-                        Next
-                        For i = 0 To x.GetUpperBound(0)
-                            INIAccess.INIDelete(App_Path() + "CueList.cue", x(i))
-                        Next
+                        If Not IsNumeric(x(d)) Then
+                            MsgBox("Invalid entry, please ensure that the entry is a numeric value.")
+                            ToolStriptxtDelete.Text = ""
+                            Exit Sub
+                        End If
+                        INIAccess.INIDelete(App_Path() + "CueList.cue", x(d))
                     End If
                     RangeFound = True
                 Next
@@ -111,10 +107,10 @@ Partial Public Class Patch
                 ListBox1.Items.RemoveAt(d)
             Next
             ' Cue numbers 1 to 999 are read in order, so the list comes out sorted by number. Only
-            ' cues whose Name reads non-empty are listed.
+            ' cues whose Ch1 reads non-empty are listed.
             For d = 1 To 999
                 s2 = INIAccess.INIRead(App_Path() + "CueList.cue", d, "Name")
-                If Not s2 = "" Then
+                If Not INIAccess.INIRead(App_Path() + "CueList.cue", d, "Ch1") = "" Then
 
                     ' Str puts a leading space before a positive number, so its length is one more
                     ' than the digit count. Cue 5 gives length 2 and is shown as "005", cue 42
@@ -486,6 +482,7 @@ Partial Public Class Patch
 
             Return
         Else
+            Me.CheckValues(e.KeyData.ToString())
             txtBump6.Text = e.KeyData.ToString()
             INIAccess.INIWrite(App_Path() + "Settings.ini", "Shortcuts", "Bump6", e.KeyData.ToString())
             Main.Bump6Map = e.KeyData.ToString()

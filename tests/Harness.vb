@@ -4,38 +4,59 @@ Imports System.Threading
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Runs a test the way the program runs: on a thread of its own, so the default form instances
-''' (My.Forms.Main, My.Forms.Patch) start fresh for it, with its own Settings.ini and CueList.cue
-''' beside the program. Controls are driven by raising their events, which reach the handlers
-''' through the designer's WithEvents/Handles wiring.
+''' Runs a test the way the program runs: on the forms' thread, with fresh default form instances
+''' (My.Forms.Main, My.Forms.Patch) and its own Settings.ini and CueList.cue beside the program.
+''' Controls are driven by raising their events, which reach the handlers through the designer's
+''' WithEvents/Handles wiring, or with the real mouse pointer where a drag needs it.
 ''' </summary>
 Public Module Harness
 
     Public ReadOnly Folder As String = AppDomain.CurrentDomain.BaseDirectory
 
     ''' <summary>
-    ''' Writes the two files, runs Body on a new thread and, whatever happens, closes every form
-    ''' and removes what the test left beside the program.
+    ''' The one thread the forms live on, as in the program: Windows Forms under Mono only ticks
+    ''' the timers that a form starts before its window exists on a thread that has had windows.
+    ''' </summary>
+    Private ReadOnly Jobs As New System.Collections.Concurrent.BlockingCollection(Of Action)
+    Private ReadOnly UI As Thread = StartUI()
+
+    Private Function StartUI() As Thread
+        Dim Worker As New Thread(Sub()
+                                     For Each Job As Action In Jobs.GetConsumingEnumerable()
+                                         Job()
+                                     Next
+                                 End Sub) With {.IsBackground = True}
+        Worker.SetApartmentState(ApartmentState.STA)
+        Worker.Start()
+        Return Worker
+    End Function
+
+    ''' <summary>
+    ''' Writes the two files, runs Body on the forms' thread and, whatever happens, closes every
+    ''' form, drops the default instances and removes what the test left beside the program.
     ''' </summary>
     Public Sub Run(ByVal Settings As String, ByVal Cues As String, ByVal Body As Action)
         Clean()
+        Said.Clear()
         If Settings IsNot Nothing Then File.WriteAllText(Folder & "Settings.ini", Settings)
         If Cues IsNot Nothing Then File.WriteAllText(Folder & "CueList.cue", Cues)
         Dim Failure As Exception = Nothing
-        Dim Worker As New Thread(Sub()
-                                     Try
-                                         Body()
-                                     Catch ex As Exception
-                                         Failure = ex
-                                     Finally
-                                         For Each Open As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
-                                             Open.Dispose()
-                                         Next
-                                     End Try
-                                 End Sub)
-        Worker.SetApartmentState(ApartmentState.STA)
-        Worker.Start()
-        Worker.Join()
+        Dim Done As New ManualResetEventSlim()
+        Jobs.Add(Sub()
+                     Try
+                         Body()
+                     Catch ex As Exception
+                         Failure = ex
+                     Finally
+                         For Each Open As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
+                             Open.Dispose()
+                         Next
+                         LightingConsole.My.MyProject.Forms.Patch = Nothing
+                         LightingConsole.My.MyProject.Forms.Main = Nothing
+                         Done.Set()
+                     End Try
+                 End Sub)
+        Done.Wait()
         Clean()
         If Failure IsNot Nothing Then Throw New Exception(Failure.Message, Failure)
     End Sub
@@ -61,13 +82,13 @@ Public Module Harness
     ''' Raises a control's event (Click, MouseDown, KeyUp ...) as Windows Forms does, through its
     ''' protected On... method.
     ''' </summary>
-    Public Sub Raise(ByVal Target As Control, ByVal EventName As String, Optional ByVal Args As EventArgs = Nothing)
+    Public Sub Raise(ByVal Target As Object, ByVal EventName As String, Optional ByVal Args As EventArgs = Nothing)
         Target.GetType().GetMethod("On" & EventName, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, New Type() {If(Args, EventArgs.Empty).GetType()}, Nothing).Invoke(Target, New Object() {If(Args, EventArgs.Empty)})
         Application.DoEvents()
     End Sub
 
-    Public Sub Click(ByVal ParamArray Targets() As Control)
-        For Each Target As Control In Targets
+    Public Sub Click(ByVal ParamArray Targets() As Object)
+        For Each Target As Object In Targets
             Raise(Target, "Click")
         Next
     End Sub
@@ -109,9 +130,14 @@ Public Module Harness
     End Function
 
     ''' <summary>
+    ''' The text of each message box that Answer answered, in turn.
+    ''' </summary>
+    Public ReadOnly Said As New List(Of String)
+
+    ''' <summary>
     ''' Answers the dialogs that the next steps open, in turn: for a message box the button to
-    ''' press; for a dialog that asks for text (InputBox, a file dialog) the text, then its first
-    ''' button (OK, Open, Save).
+    ''' press; for a dialog that asks for text (InputBox, a file dialog) the text, then its OK, Open
+    ''' or Save button.
     ''' </summary>
     Public Sub Answer(ByVal ParamArray Replies() As String)
         Dim Queue As New Queue(Of String)(Replies)
@@ -121,11 +147,13 @@ Public Module Harness
                                     If Dialog Is Nothing OrElse Queue.Count = 0 Then Exit Sub
                                     Dim Reply As String = Queue.Dequeue()
                                     If Queue.Count = 0 Then Ticker.Stop()
+                                    Dim Text = Dialog.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                    If Text IsNot Nothing Then Said.Add(CStr(Text.GetValue(Dialog)))
                                     Dim Buttons = Controls(Dialog).OfType(Of Button)()
                                     Dim Pressed As Button = Buttons.FirstOrDefault(Function(Key) Key.Text.Replace("&", "") = Reply)
                                     If Pressed Is Nothing Then
-                                        Controls(Dialog).First(Function(Box) TypeOf Box Is TextBox OrElse TypeOf Box Is ComboBox).Text = Reply
-                                        Pressed = Buttons.First()
+                                        Controls(Dialog).First(Function(Box) TypeOf Box Is TextBox OrElse (TypeOf Box Is ComboBox AndAlso CType(Box, ComboBox).DropDownStyle = ComboBoxStyle.DropDown)).Text = Reply
+                                        Pressed = Buttons.First(Function(Key) {"OK", "Open", "Save"}.Contains(Key.Text))
                                     End If
                                     Pressed.PerformClick()
                                 End Sub
@@ -147,6 +175,25 @@ Public Module Harness
         Raise(Knob, "MouseMove", New MouseEventArgs(MouseButtons.Left, 0, Grip.X, Grip.Y, 0))
         Raise(Knob, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, Grip.X, Grip.Y, 0))
     End Sub
+
+    ''' <summary>
+    ''' Drags with the real mouse pointer (xdotool, on the test's X display) from a point of one
+    ''' control to a point of another, while the forms go on handling their messages.
+    ''' </summary>
+    Public Sub MouseDrag(ByVal Source As Control, ByVal From As Drawing.Point, ByVal Target As Control, ByVal [To] As Drawing.Point)
+        Dim A As Drawing.Point = Source.PointToScreen(From), B As Drawing.Point = Target.PointToScreen([To])
+        Dim Tool As Process = Process.Start("xdotool", String.Format("mousemove {0} {1} mousedown 1 sleep 0.3 mousemove {2} {3} sleep 0.3 mousemove {4} {5} sleep 0.3 mouseup 1 sleep 0.3", A.X, A.Y, (A.X + B.X) \ 2, (A.Y + B.Y) \ 2, B.X, B.Y))
+        WaitFor(Function() Tool.HasExited)
+        WaitFor(Function() False, 0.5)
+    End Sub
+
+    ''' <summary>
+    ''' The middle of a list box's row.
+    ''' </summary>
+    Public Function Row(ByVal List As ListBox, ByVal Index As Integer) As Drawing.Point
+        Dim Area As Drawing.Rectangle = List.GetItemRectangle(Index)
+        Return New Drawing.Point(Area.Left + 20, Area.Top + Area.Height \ 2)
+    End Function
 
     ''' <summary>
     ''' The levels of the last frame sent to DMX device 0.
