@@ -127,11 +127,11 @@ Partial Public Class Main
                     If PrevCue = CurCue Then PrevCue = "-Start of show-"
                 End If
                 If NextCue1 = CurCue Then
-                    NextCue1 = "-End of Show-" : NextCue2 = "" : NextCue3 = ""
+                    NextCue1 = "-End of Show-" : NextCue2 = "" : NextCue3 = "" : NextCue1Label = "" : NextCue2Label = "" : NextCue3Label = ""
                 ElseIf NextCue2 = NextCue1 Then
-                    NextCue2 = "-End of Show-" : NextCue3 = ""
+                    NextCue2 = "-End of Show-" : NextCue3 = "" : NextCue2Label = "" : NextCue3Label = ""
                 ElseIf NextCue3 = NextCue2 Then
-                    NextCue3 = "-End of Show-"
+                    NextCue3 = "-End of Show-" : NextCue3Label = ""
                 End If
                 StatusNQ.Text = NextCue1
                 StatusPQ.Text = PrevCue

@@ -200,6 +200,7 @@ Public Class ConsoleTest
                                   Assert.True(Faded(Main))
                                   Assert.Equal("Black", Main.StatusCQ.Text)
                                   Assert.Equal("00", Main.Status1.Text)
+                                  Assert.EndsWith(vbCrLf & "  3  Finale" & vbCrLf & "  -End of Show-  ", Main.StatusSeq.Text)
                                   Click(Main.KeyBlack)
                                   Assert.True(Faded(Main))
                                   Assert.Equal("1", Main.StatusCQ.Text)
