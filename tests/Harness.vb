@@ -53,6 +53,10 @@ Public Module Harness
                          Next
                          LightingConsole.My.MyProject.Forms.Patch = Nothing
                          LightingConsole.My.MyProject.Forms.Main = Nothing
+                         For Each Ticker As Windows.Forms.Timer In Tickers
+                             Ticker.Dispose()
+                         Next
+                         Tickers.Clear()
                          Done.Set()
                      End Try
                  End Sub)
@@ -133,6 +137,7 @@ Public Module Harness
     ''' The text of each message box that Answer answered, in turn.
     ''' </summary>
     Public ReadOnly Said As New List(Of String)
+    Private ReadOnly Tickers As New List(Of Windows.Forms.Timer)
 
     ''' <summary>
     ''' Answers the dialogs that the next steps open, in turn: for a message box the button to
@@ -142,6 +147,7 @@ Public Module Harness
     Public Sub Answer(ByVal ParamArray Replies() As String)
         Dim Queue As New Queue(Of String)(Replies)
         Dim Ticker As New Windows.Forms.Timer With {.Interval = 200}
+        Tickers.Add(Ticker)
         AddHandler Ticker.Tick, Sub()
                                     Dim Dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(Open) Open.Modal)
                                     If Dialog Is Nothing OrElse Queue.Count = 0 Then Exit Sub
