@@ -86,8 +86,9 @@ Public Module INIAccess
     End Function
 
     Private Function FindSection(ByVal Lines As List(Of String), ByVal Section As String) As Integer
+        Dim Header As String = "[" & Section & "]"
         For i As Integer = 0 To Lines.Count - 1
-            If String.Equals(Lines(i).Trim(), "[" & Section & "]", StringComparison.OrdinalIgnoreCase) Then Return i
+            If String.Equals(Lines(i).Trim(), Header, StringComparison.OrdinalIgnoreCase) Then Return i
         Next
         Return -1
     End Function
