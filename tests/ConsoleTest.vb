@@ -8,15 +8,6 @@ Public Class ConsoleTest
 
     Private Shared ReadOnly Cues As String = Cue("1", 2, "Opening", "80", "20") & Cue("2", 2, "Middle", "FL") & Cue("3", 4, "Finale", "40")
 
-    ''' <summary>
-    ''' The console started on cue 1, its fade finished.
-    ''' </summary>
-    Private Shared Function Ready() As LightingConsole.Main
-        Dim Main = Console()
-        Assert.True(WaitFor(Function() Main.StatusCQ.Text = "1" AndAlso Not Main.Timer1.Enabled))
-        Return Main
-    End Function
-
     Private Shared Function Faded(ByVal Main As LightingConsole.Main) As Boolean
         Return WaitFor(Function() Not Main.Timer1.Enabled)
     End Function

@@ -83,6 +83,15 @@ Public Module Harness
     End Function
 
     ''' <summary>
+    ''' The console started on cue 1, its fade finished.
+    ''' </summary>
+    Public Function Ready() As LightingConsole.Main
+        Dim Main = Console()
+        Assert.True(WaitFor(Function() Main.StatusCQ.Text = "1" AndAlso Not Main.Timer1.Enabled))
+        Return Main
+    End Function
+
+    ''' <summary>
     ''' Raises a control's event (Click, MouseDown, KeyUp ...) as Windows Forms does, through its
     ''' protected On... method.
     ''' </summary>

@@ -12,9 +12,7 @@ Public Class PatchTest
     ''' The console on cue 1 with its Control Panel open, as the Menu key opens it.
     ''' </summary>
     Private Shared Function Panel(Optional ByRef Main As LightingConsole.Main = Nothing) As LightingConsole.Patch
-        Main = Console()
-        Dim Shown As LightingConsole.Main = Main
-        Assert.True(WaitFor(Function() Shown.StatusCQ.Text = "1" AndAlso Not Shown.Timer1.Enabled))
+        Main = Ready()
         Click(Main.KeyMenu)
         Return Application.OpenForms.OfType(Of LightingConsole.Patch)().Single()
     End Function
