@@ -34,94 +34,87 @@ Partial Public Class Main
         Dim preline(15) As String
 
         If bclickedMaster Then
-            ' The fader's Top travels strictly between 409 (full) and 635 (zero), a span of 226
-            ' pixels. Outside that range the branches below pin it to an end.
-            If pt.Y - YLoc > 409 And pt.Y - YLoc < 635 Then
-                MasterFader.Top = pt.Y - YLoc
-                ' Converts the position to percent. For example, Top 522 gives 100*(113/226) = 50,
-                ' so mastervalue is 0.5. Top 409 gives 100 and Top 635 gives 0.
-                masterint = Math.Round(100 * ((635 - MasterFader.Top) / (226)), 0)
-                mastervalue = masterint / 100
+            ' The fader's Top travels between 409 (full) and 635 (zero), a span of 226 pixels. A
+            ' drag past either end pins it to that end, and the levels follow it there as well.
+            MasterFader.Top = Math.Min(Math.Max(pt.Y - YLoc, 409), 635)
+            ' Converts the position to percent. For example, Top 522 gives 100*(113/226) = 50,
+            ' so mastervalue is 0.5. Top 409 gives 100 and Top 635 gives 0.
+            masterint = Math.Round(100 * ((635 - MasterFader.Top) / (226)), 0)
+            mastervalue = masterint / 100
 
-                ' The top 6% of travel counts as full, so Top 420 gives masterint 95 but
-                ' mastervalue 1. StatusM still shows 95 in that case.
-                If mastervalue > .94 Then
-                    mastervalue = 1
-                End If
-
-                ' Str reserves a leading sign space, so Str(5) has length 2 and becomes "05",
-                ' while Str(50) has length 3 and is shown as is.
-                If Len(Str(masterint)) < 3 Then
-                    StatusM.Text = "0" & masterint
-                Else
-                    StatusM.Text = masterint
-                End If
-
-                For i As Integer = 0 To 14
-                    ' The clamp writes back into PreMaster, so stored preset levels stay within 0
-                    ' to 100 after any master move.
-                    If PreMaster(i) > 100 Then
-                        PreMaster(i) = 100 'If copying over a value>100
-                    ElseIf PreMaster(i) < 0 Then
-                        PreMaster(i) = 0
-                    End If
-                    ' The output level is the preset level scaled by the master. For example, 80
-                    ' at master 0.5 gives 40. preline holds strings, so the comparisons below
-                    ' convert back to numbers; this only works because the string is still numeric
-                    ' at that point.
-                    preline(i) = Math.Round(PreMaster(i) * mastervalue, 0)
-                    ' Full is shown as "FL" and single digits are padded, so 7 becomes "07". Every
-                    ' status window therefore shows two characters.
-                    If preline(i) = 100 Then
-                        preline(i) = "FL"
-                    ElseIf preline(i) < 10 Then
-                        preline(i) = "0" & preline(i)
-                    End If
-                Next
-
-                'Update Status Windows based on master and Preset to be recalled
-                Status1.Text = preline(0)
-                Status2.Text = preline(1)
-                Status3.Text = preline(2)
-                Status4.Text = preline(3)
-                Status5.Text = preline(4)
-                Status6.Text = preline(5)
-                Status7.Text = preline(6)
-                Status8.Text = preline(7)
-                Status9.Text = preline(8)
-                Status10.Text = preline(9)
-                Status11.Text = preline(10)
-                Status12.Text = preline(11)
-                Status13.Text = preline(12)
-                Status14.Text = preline(13)
-                Status15.Text = preline(14)
-
-                ' Update repaints each window immediately, so the levels track the drag instead of
-                ' waiting for the message loop.
-                Status1.Update()
-                Status2.Update()
-                Status3.Update()
-                Status4.Update()
-                Status5.Update()
-                Status6.Update()
-                Status7.Update()
-                Status8.Update()
-                Status9.Update()
-                Status10.Update()
-                Status11.Update()
-                Status12.Update()
-                Status13.Update()
-                Status14.Update()
-                Status15.Update()
-                StatusM.Update()
-
-            ElseIf pt.Y - YLoc <= 409 Then
-                MasterFader.Top = 409
-                StatusM.Text = "FL"
-            ElseIf pt.Y - YLoc >= 635 Then
-                MasterFader.Top = 635
-                StatusM.Text = "00"
+            ' The top 6% of travel counts as full, so Top 420 gives masterint 95 but
+            ' mastervalue 1. StatusM still shows 95 in that case.
+            If mastervalue > .94 Then
+                mastervalue = 1
             End If
+
+            ' Str reserves a leading sign space, so Str(5) has length 2 and becomes "05",
+            ' while Str(50) has length 3 and is shown as is. Full is shown as "FL".
+            If Len(Str(masterint)) < 3 Then
+                StatusM.Text = "0" & masterint
+            ElseIf masterint = 100 Then
+                StatusM.Text = "FL"
+            Else
+                StatusM.Text = masterint
+            End If
+
+            For i As Integer = 0 To 14
+                ' The clamp writes back into PreMaster, so stored preset levels stay within 0
+                ' to 100 after any master move.
+                If PreMaster(i) > 100 Then
+                    PreMaster(i) = 100 'If copying over a value>100
+                ElseIf PreMaster(i) < 0 Then
+                    PreMaster(i) = 0
+                End If
+                ' The output level is the preset level scaled by the master. For example, 80
+                ' at master 0.5 gives 40. preline holds strings, so the comparisons below
+                ' convert back to numbers; this only works because the string is still numeric
+                ' at that point.
+                preline(i) = Math.Round(PreMaster(i) * mastervalue, 0)
+                ' Full is shown as "FL" and single digits are padded, so 7 becomes "07". Every
+                ' status window therefore shows two characters.
+                If preline(i) = 100 Then
+                    preline(i) = "FL"
+                ElseIf preline(i) < 10 Then
+                    preline(i) = "0" & preline(i)
+                End If
+            Next
+
+            'Update Status Windows based on master and Preset to be recalled
+            Status1.Text = preline(0)
+            Status2.Text = preline(1)
+            Status3.Text = preline(2)
+            Status4.Text = preline(3)
+            Status5.Text = preline(4)
+            Status6.Text = preline(5)
+            Status7.Text = preline(6)
+            Status8.Text = preline(7)
+            Status9.Text = preline(8)
+            Status10.Text = preline(9)
+            Status11.Text = preline(10)
+            Status12.Text = preline(11)
+            Status13.Text = preline(12)
+            Status14.Text = preline(13)
+            Status15.Text = preline(14)
+
+            ' Update repaints each window immediately, so the levels track the drag instead of
+            ' waiting for the message loop.
+            Status1.Update()
+            Status2.Update()
+            Status3.Update()
+            Status4.Update()
+            Status5.Update()
+            Status6.Update()
+            Status7.Update()
+            Status8.Update()
+            Status9.Update()
+            Status10.Update()
+            Status11.Update()
+            Status12.Update()
+            Status13.Update()
+            Status14.Update()
+            Status15.Update()
+            StatusM.Update()
 
         End If
     End Sub

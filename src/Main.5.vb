@@ -109,8 +109,9 @@ Partial Public Class Main
             KeyDelete.ForeColor = Color.White
             KeyTime.ForeColor = Color.White
             KeyExit.ForeColor = Color.White
-            ' The shortest fade is 2 tenths, 0.2 seconds. Smaller entries are raised to it.
-            If KeyEntered < 2 Then
+            ' The shortest fade is 2 tenths, 0.2 seconds. Smaller or empty entries are raised to
+            ' it; OrElse stops at the empty check, as comparing "" with 2 would fail.
+            If KeyEntered = "" OrElse KeyEntered < 2 Then
                 KeyEntered = 2
             End If
             ' The time goes to the current cue's section, which is why KeyTime does nothing while

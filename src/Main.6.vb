@@ -156,25 +156,26 @@ Partial Public Class Main
         ' a is incremented before this test, so the first tick is step 1 of i. If i is 0, the
         ' first tick skips the fade and goes straight to the final fader positions.
         If a <= i Then
-            ' Linear fade from the start level to the target: level = start - (start - target) / i
-            ' * a. For example, start 80, target 20, i = 30 and a = 15 gives 80 - 60 / 30 * 15 =
-            ' 50. At a = i it lands exactly on the target. Math.Round uses banker's rounding by
-            ' default, so 2.5 becomes 2.
-            CueFade(0) = Math.Round(StatusVal(0) - ((StatusVal(0) - CueLoad(0)) / i * a), 0)
-            CueFade(1) = Math.Round(StatusVal(1) - ((StatusVal(1) - CueLoad(1)) / i * a), 0)
-            CueFade(2) = Math.Round(StatusVal(2) - ((StatusVal(2) - CueLoad(2)) / i * a), 0)
-            CueFade(3) = Math.Round(StatusVal(3) - ((StatusVal(3) - CueLoad(3)) / i * a), 0)
-            CueFade(4) = Math.Round(StatusVal(4) - ((StatusVal(4) - CueLoad(4)) / i * a), 0)
-            CueFade(5) = Math.Round(StatusVal(5) - ((StatusVal(5) - CueLoad(5)) / i * a), 0)
-            CueFade(6) = Math.Round(StatusVal(6) - ((StatusVal(6) - CueLoad(6)) / i * a), 0)
-            CueFade(7) = Math.Round(StatusVal(7) - ((StatusVal(7) - CueLoad(7)) / i * a), 0)
-            CueFade(8) = Math.Round(StatusVal(8) - ((StatusVal(8) - CueLoad(8)) / i * a), 0)
-            CueFade(9) = Math.Round(StatusVal(9) - ((StatusVal(9) - CueLoad(9)) / i * a), 0)
-            CueFade(10) = Math.Round(StatusVal(10) - ((StatusVal(10) - CueLoad(10)) / i * a), 0)
-            CueFade(11) = Math.Round(StatusVal(11) - ((StatusVal(11) - CueLoad(11)) / i * a), 0)
-            CueFade(12) = Math.Round(StatusVal(12) - ((StatusVal(12) - CueLoad(12)) / i * a), 0)
-            CueFade(13) = Math.Round(StatusVal(13) - ((StatusVal(13) - CueLoad(13)) / i * a), 0)
-            CueFade(14) = Math.Round(StatusVal(14) - ((StatusVal(14) - CueLoad(14)) / i * a), 0)
+            ' Linear fade from the start level to the target, the cue's level under the master:
+            ' level = start - (start - target) / i * a. For example, start 80, target 20, i = 30
+            ' and a = 15 gives 80 - 60 / 30 * 15 = 50. At a = i it lands exactly on the level the
+            ' faders are then moved to. Math.Round uses banker's rounding by default, so 2.5
+            ' becomes 2.
+            CueFade(0) = Math.Round(StatusVal(0) - ((StatusVal(0) - CueLoad(0) * mastervalue) / i * a), 0)
+            CueFade(1) = Math.Round(StatusVal(1) - ((StatusVal(1) - CueLoad(1) * mastervalue) / i * a), 0)
+            CueFade(2) = Math.Round(StatusVal(2) - ((StatusVal(2) - CueLoad(2) * mastervalue) / i * a), 0)
+            CueFade(3) = Math.Round(StatusVal(3) - ((StatusVal(3) - CueLoad(3) * mastervalue) / i * a), 0)
+            CueFade(4) = Math.Round(StatusVal(4) - ((StatusVal(4) - CueLoad(4) * mastervalue) / i * a), 0)
+            CueFade(5) = Math.Round(StatusVal(5) - ((StatusVal(5) - CueLoad(5) * mastervalue) / i * a), 0)
+            CueFade(6) = Math.Round(StatusVal(6) - ((StatusVal(6) - CueLoad(6) * mastervalue) / i * a), 0)
+            CueFade(7) = Math.Round(StatusVal(7) - ((StatusVal(7) - CueLoad(7) * mastervalue) / i * a), 0)
+            CueFade(8) = Math.Round(StatusVal(8) - ((StatusVal(8) - CueLoad(8) * mastervalue) / i * a), 0)
+            CueFade(9) = Math.Round(StatusVal(9) - ((StatusVal(9) - CueLoad(9) * mastervalue) / i * a), 0)
+            CueFade(10) = Math.Round(StatusVal(10) - ((StatusVal(10) - CueLoad(10) * mastervalue) / i * a), 0)
+            CueFade(11) = Math.Round(StatusVal(11) - ((StatusVal(11) - CueLoad(11) * mastervalue) / i * a), 0)
+            CueFade(12) = Math.Round(StatusVal(12) - ((StatusVal(12) - CueLoad(12) * mastervalue) / i * a), 0)
+            CueFade(13) = Math.Round(StatusVal(13) - ((StatusVal(13) - CueLoad(13) * mastervalue) / i * a), 0)
+            CueFade(14) = Math.Round(StatusVal(14) - ((StatusVal(14) - CueLoad(14) * mastervalue) / i * a), 0)
             ' The label format is two digits, so 5 shows as "05" and 0 as "00". 100 shows as "FL".
             For x = 0 To 14
                 If CueFade(x) < 10 Then

@@ -113,10 +113,10 @@ Partial Public Class Main
                 NextCue3Label = INIAccess.INIRead(App_Path() + "CueList.cue", NextCue3, "Name")
                 StatusCQ.Text = CurCue
                 ' The cue before Black has no next cue, so the display shows start and end around
-                ' Black and stops here.
+                ' Black and stops here. StatusPQ keeps that cue, for Black pressed again.
                 If PrevCue = NextCue1 Then
-                    PrevCue = "-Start of Show-" : NextCue1 = "-End of Show-"
-                    StatusPQ.Text = "" : PrevCueLabel = "" : StatusNQ.Text = "" : NextCue2 = "" : NextCue3 = ""
+                    StatusPQ.Text = PrevCue : PrevCue = "-Start of Show-" : NextCue1 = "-End of Show-"
+                    PrevCueLabel = "" : StatusNQ.Text = "" : NextCue2 = "" : NextCue3 = ""
                     NextCue1Label = "" : NextCue2Label = "" : NextCue3Label = ""
                     StatusSeq.Text = "  " + PrevCue + "  " + PrevCueLabel + vbNewLine + ">" + CurCue + "  " + CurCueLabel + vbCrLf + _
                             "  " + NextCue1 + "  " + NextCue1Label + vbCrLf + _

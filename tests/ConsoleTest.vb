@@ -23,6 +23,15 @@ Public Class ConsoleTest
                                   ' Near the top counts as full: the levels are not scaled.
                                   Drag(Main.MasterFader, 415)
                                   Assert.Equal("80", Main.Status1.Text)
+                                  ' Past either end the levels follow the master as well.
+                                  Drag(Main.MasterFader, 700)
+                                  Assert.Equal("00", Main.StatusM.Text)
+                                  Assert.Equal("00", Main.Status1.Text)
+                                  Assert.True(WaitFor(Function() Frame()(0) = 0))
+                                  Drag(Main.MasterFader, 300)
+                                  Assert.Equal("FL", Main.StatusM.Text)
+                                  Assert.Equal("80", Main.Status1.Text)
+                                  Assert.True(WaitFor(Function() Frame()(0) = 204))
                               End Sub)
     End Sub
 
@@ -121,6 +130,12 @@ Public Class ConsoleTest
                                   Assert.True(Faded(Main))
                                   Assert.Equal({"70", "60", "50", "40"}, Steps.Take(4))
                                   Assert.Equal("0.4", Main.StatusTime.Text)
+                                  ' Under the master at 50 the fade steps towards the cue's level under it, never past.
+                                  Drag(Main.MasterFader, 522)
+                                  Steps.Clear()
+                                  Click(Main.KeyRecall, Main.Key2, Main.KeyEnter)
+                                  Assert.True(Faded(Main))
+                                  Assert.Equal({"35", "50"}, Steps)
                               End Sub)
     End Sub
 
@@ -164,6 +179,11 @@ Public Class ConsoleTest
                                   Click(Main.KeyTime, Main.Key1, Main.KeyEnter)
                                   Assert.Equal("Time for cue: 1 set to the minimum of 0.2 seconds", Main.StatusWindow.Text)
                                   Assert.Equal("2", INIAccess.INIRead(Folder & "CueList.cue", "1", "Time"))
+                                  Click(Main.KeyTime, Main.Key4, Main.KeyEnter)
+                                  ' Nothing typed gets the minimum too.
+                                  Click(Main.KeyTime, Main.KeyEnter)
+                                  Assert.Equal("Time for cue: 1 set to the minimum of 0.2 seconds", Main.StatusWindow.Text)
+                                  Assert.Equal("2", INIAccess.INIRead(Folder & "CueList.cue", "1", "Time"))
                               End Sub)
     End Sub
 
@@ -196,6 +216,14 @@ Public Class ConsoleTest
                                   Assert.True(Faded(Main))
                                   Assert.Equal("1", Main.StatusCQ.Text)
                                   Assert.Equal("80", Main.Status1.Text)
+                                  ' From the last cue too.
+                                  Click(Main.KeyRecall, Main.Key3, Main.KeyEnter)
+                                  Click(Main.KeyBlack)
+                                  Assert.True(Faded(Main))
+                                  Click(Main.KeyBlack)
+                                  Assert.True(Faded(Main))
+                                  Assert.Equal("3", Main.StatusCQ.Text)
+                                  Assert.Equal("40", Main.Status1.Text)
                               End Sub)
     End Sub
 
