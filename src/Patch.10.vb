@@ -372,7 +372,7 @@ Partial Public Class Patch
         SaveAsDialog.InitialDirectory = App_Path()
 
         If SaveAsDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
-            My.Computer.FileSystem.CopyFile(App_Path() & "CueList.cue", SaveAsDialog.FileName)
+            My.Computer.FileSystem.CopyFile(App_Path() & "CueList.cue", SaveAsDialog.FileName, True)
         End If
 
     End Sub

@@ -48,6 +48,10 @@ Partial Public Class Patch
         txtBump13.Text = Main.Bump13Map
         txtBump14.Text = Main.Bump14Map
         txtBump15.Text = Main.Bump15Map
+        ' Mono gives each text box an edit menu of its own, shown instead of KeyMapMenuStrip.
+        For Each Box As Control In GroupBox1.Controls
+            If Box.ContextMenuStrip Is KeyMapMenuStrip Then Box.ContextMenu = Nothing
+        Next
 
         ' *** Submaster 1 ***
         For i As Integer = 0 To 512 Step 1

@@ -265,6 +265,7 @@ Partial Public Class Patch
         End If
         If e.Button = MouseButtons.Left Then
             bFromInput = True
+            bRearrange = False
             Dim str As String = CStr(ListBox1.SelectedItem)
             ' The first three characters are the zero-padded cue number, so "012 Intro" gives 12.
             PrevCue = CInt(ListBox1.SelectedItem().ToString.Remove(3, (ListBox1.SelectedItem.ToString.Length - 3)))
@@ -369,16 +370,18 @@ Partial Public Class Patch
             Dim str As String
             str = ListBox3.SelectedItem
             SavedIndex = ListBox2.SelectedIndex
-            bRearrange = True
             If str = "" Then Exit Sub
-            ListBox2.DoDragDrop(str, DragDropEffects.Move)
+            bRearrange = True
         ElseIf e.Button = MouseButtons.Right Then
         End If
     End Sub
 
     Private Sub ListBox2_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListBox2.MouseMove
-        If bRearrange Then
+        ' The drag starts only once the mouse moves with the left button held, so a plain click
+        ' only selects the row.
+        If bRearrange And e.Button = MouseButtons.Left Then
             bDrag = True
+            ListBox2.DoDragDrop(ListBox3.SelectedItem, DragDropEffects.Move)
         End If
     End Sub
 

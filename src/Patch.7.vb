@@ -230,7 +230,7 @@ cancel:
     End Sub
 
     Private Sub RevertToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        OpenFileDialog1.InitialDirectory = App_Path() & "backup"
+        OpenFileDialog1.InitialDirectory = App_Path() & "Backup"
         OpenFileDialog1.FileName = ""
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             Dim strLoc As String = OpenFileDialog1.FileName
@@ -344,7 +344,7 @@ cancel:
     End Sub
 
     Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
-        OpenFileDialog1.InitialDirectory = App_Path() & "backup"
+        OpenFileDialog1.InitialDirectory = App_Path() & "Backup"
         OpenFileDialog1.FileName = ""
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             Dim strLoc As String = OpenFileDialog1.FileName
@@ -410,6 +410,9 @@ cancel:
                 End If
             Next y
         Next x
+        ' A print dialog or an earlier preview may have left its own controller on the document
+        ' (Mono keeps them there), so each preview and print starts from the standard one.
+        PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
         PrintPreviewDialog1.ShowDialog()
         TopMost = True
     End Sub
@@ -425,6 +428,7 @@ cancel:
             Next y
         Next x
         TopMost = False
+        PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
         If MyPrintDialog.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             PrintDocument1.Print()
         End If

@@ -286,8 +286,9 @@ Partial Public Class Patch
 
     ''' <summary>
     ''' Frees a key before it is given to a command. Every shortcut box whose text equals key is
-    ''' emptied, so a key string appears in at most one box. Only the box text is touched here.
-    ''' Matching is on exact text, so "R" and "R, Shift" count as different keys.
+    ''' emptied, so a key string appears in at most one box. The boxes are then saved and copied
+    ''' to Main as Clear does, so the command that lost the key keeps it nowhere. Matching is on
+    ''' exact text, so "R" and "R, Shift" count as different keys.
     ''' </summary>
     Private Sub CheckValues(ByVal key As String)
         If txtRecall.Text = key Then
@@ -387,7 +388,7 @@ Partial Public Class Patch
         If txtBump15.Text = key Then
             txtBump15.Text = ""
         End If
-
+        ClearToolStripMenuItem_Click(Nothing, EventArgs.Empty)
 
     End Sub
 

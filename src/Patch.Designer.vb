@@ -235,6 +235,7 @@ Partial Class Patch
         '
         'ToolStripTxtStartNum
         '
+        Me.ToolStripTxtStartNum.AutoSize = False
         Me.ToolStripTxtStartNum.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.ToolStripTxtStartNum.MaxLength = 3
         Me.ToolStripTxtStartNum.Name = "ToolStripTxtStartNum"
@@ -257,6 +258,7 @@ Partial Class Patch
         '
         'ToolStriptxtDelete
         '
+        Me.ToolStriptxtDelete.AutoSize = False
         Me.ToolStriptxtDelete.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.ToolStriptxtDelete.Name = "ToolStriptxtDelete"
         Me.ToolStriptxtDelete.Size = New System.Drawing.Size(80, 21)

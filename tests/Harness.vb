@@ -60,7 +60,15 @@ Public Module Harness
                          Done.Set()
                      End Try
                  End Sub)
-        Done.Wait()
+        ' A dialog that a failing step leaves open would hold the test for ever: after a minute the
+        ' dialogs still open are closed, and the test goes on to its failure.
+        While Not Done.Wait(60000)
+            Application.OpenForms(0).BeginInvoke(New MethodInvoker(Sub()
+                                                                       For Each Dialog As Form In Application.OpenForms.Cast(Of Form)().Where(Function(Open) Open.Modal).ToList()
+                                                                           Dialog.Close()
+                                                                       Next
+                                                                   End Sub))
+        End While
         Clean()
         If Failure IsNot Nothing Then Throw New Exception(Failure.Message, Failure)
     End Sub
@@ -170,7 +178,8 @@ Public Module Harness
                                         Controls(Dialog).First(Function(Box) TypeOf Box Is TextBox OrElse (TypeOf Box Is ComboBox AndAlso CType(Box, ComboBox).DropDownStyle = ComboBoxStyle.DropDown)).Text = Reply
                                         Pressed = Buttons.First(Function(Key) {"OK", "Open", "Save"}.Contains(Key.Text))
                                     End If
-                                    Pressed.PerformClick()
+                                    ' Pressed after this tick, so that a message box the button opens is answered by the next.
+                                    Dialog.BeginInvoke(New MethodInvoker(AddressOf Pressed.PerformClick))
                                 End Sub
         Ticker.Start()
     End Sub
@@ -197,7 +206,22 @@ Public Module Harness
     ''' </summary>
     Public Sub MouseDrag(ByVal Source As Control, ByVal From As Drawing.Point, ByVal Target As Control, ByVal [To] As Drawing.Point)
         Dim A As Drawing.Point = Source.PointToScreen(From), B As Drawing.Point = Target.PointToScreen([To])
-        Dim Tool As Process = Process.Start("xdotool", String.Format("mousemove {0} {1} mousedown 1 sleep 0.3 mousemove {2} {3} sleep 0.3 mousemove {4} {5} sleep 0.3 mouseup 1 sleep 0.3", A.X, A.Y, (A.X + B.X) \ 2, (A.Y + B.Y) \ 2, B.X, B.Y))
+        Xdotool(String.Format("mousemove {0} {1} mousedown 1 sleep 0.3 mousemove {2} {3} sleep 0.3 mousemove {4} {5} sleep 0.3 mouseup 1 sleep 0.3", A.X, A.Y, (A.X + B.X) \ 2, (A.Y + B.Y) \ 2, B.X, B.Y))
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a point of a control with the real mouse pointer (Button 1 left, 3 right), then goes on
+    ''' with the real mouse and keys as Steps gives them in xdotool's words ("key End BackSpace type
+    ''' 10", "mousemove_relative 20 10 click 1"), as a person does.
+    ''' </summary>
+    Public Sub MouseClick(ByVal Target As Control, ByVal At As Drawing.Point, Optional ByVal Button As Integer = 1, Optional ByVal Steps As String = "")
+        Dim A As Drawing.Point = Target.PointToScreen(At)
+        ' Steps come last: xdotool's type takes every word after it as text.
+        Xdotool(String.Format("mousemove {0} {1} click {2} sleep 0.3 {3}", A.X, A.Y, Button, Steps))
+    End Sub
+
+    Private Sub Xdotool(ByVal Steps As String)
+        Dim Tool As Process = Process.Start("xdotool", Steps)
         WaitFor(Function() Tool.HasExited)
         WaitFor(Function() False, 0.5)
     End Sub

@@ -17,6 +17,14 @@ Public Class PatchTest
         Return Application.OpenForms.OfType(Of LightingConsole.Patch)().Single()
     End Function
 
+    ''' <summary>
+    ''' Clicks into a toolbar text box with the real pointer, a little way in from its left edge as
+    ''' a person does, and types Typed over its text.
+    ''' </summary>
+    Private Shared Sub TypeInto(ByVal Box As ToolStripTextBox, ByVal Typed As String)
+        MouseClick(Box.Owner, New Drawing.Point(Box.Bounds.Left + 20, Box.Bounds.Top + Box.Bounds.Height \ 2), 1, "key End BackSpace BackSpace BackSpace type " & Typed)
+    End Sub
+
     Private Shared Function Listed(ByVal List As ListBox) As String()
         Return List.Items.Cast(Of Object)().Select(Function(Item) CStr(Item)).ToArray()
     End Function
@@ -109,7 +117,7 @@ Public Class PatchTest
                                   Dim Main As LightingConsole.Main = Nothing
                                   Dim P = Panel(Main)
                                   Assert.Equal({"001 Opening", "002 Middle", "005 Finale"}, Listed(P.ListBox1))
-                                  P.ToolStripTxtStartNum.Text = "10"
+                                  TypeInto(P.ToolStripTxtStartNum, "10")
                                   MouseDrag(P.ListBox1, Row(P.ListBox1, 2), P.ListBox2, New Drawing.Point(30, 20))
                                   MouseDrag(P.ListBox1, Row(P.ListBox1, 0), P.ListBox2, New Drawing.Point(30, 80))
                                   Assert.Equal({"010 Finale", "011 Opening"}, Listed(P.ListBox2))
@@ -135,10 +143,12 @@ Public Class PatchTest
                                   Assert.Equal({"010 Opening", "011 Middle", "012 Finale"}, Listed(P.ListBox2))
                                   MouseDrag(P.ListBox2, Row(P.ListBox2, 2), P.ListBox2, Row(P.ListBox2, 0))
                                   Assert.Equal({"010 Finale", "011 Opening", "012 Middle"}, Listed(P.ListBox2))
-                                  MouseDrag(P.ListBox2, Row(P.ListBox2, 1), P.ListBox2, Row(P.ListBox2, 1))
+                                  ' A plain click only selects the row.
+                                  MouseClick(P.ListBox2, Row(P.ListBox2, 1))
+                                  Assert.Equal({"010 Finale", "011 Opening", "012 Middle"}, Listed(P.ListBox2))
                                   Raise(P.ListBox2, "KeyUp", New KeyEventArgs(Keys.Delete))
                                   Assert.Equal({"010 Finale", "011 Middle"}, Listed(P.ListBox2))
-                                  MouseDrag(P.ListBox2, Row(P.ListBox2, 0), P.ListBox2, Row(P.ListBox2, 0))
+                                  MouseClick(P.ListBox2, Row(P.ListBox2, 0))
                                   Answer("Prologue")
                                   Click(P.RenameToolStripMenuItem)
                                   Assert.Equal({"010 Prologue", "011 Middle"}, Listed(P.ListBox2))
@@ -169,7 +179,7 @@ Public Class PatchTest
         Run(Settings(), Cues, Sub()
                                   Dim Main As LightingConsole.Main = Nothing
                                   Dim P = Panel(Main)
-                                  P.ToolStriptxtDelete.Text = "2"
+                                  TypeInto(P.ToolStriptxtDelete, "2")
                                   Answer("Yes")
                                   Click(P.ToolStripButton1)
                                   Assert.Equal({"001 Opening", "005 Finale"}, Listed(P.ListBox1))
@@ -200,7 +210,8 @@ Public Class PatchTest
                                   Directory.CreateDirectory(Folder & "Backup")
                                   File.WriteAllText(Folder & "Backup/Old.cue", Cue("7", 2, "Old"))
                                   Dim Before As String = Read("CueList.cue")
-                                  Answer(Folder & "Backup/Old.cue", "Yes")
+                                  ' The dialog opens in Backup, so the file's name is enough.
+                                  Answer("Old.cue", "Yes")
                                   Click(P.ToolStripButton2)
                                   Assert.Equal({"007 Old"}, Listed(P.ListBox1))
                                   Assert.Equal(Cue("7", 2, "Old"), Read("CueList.cue"))
@@ -214,6 +225,11 @@ Public Class PatchTest
         Run(Settings(), Cues, Sub()
                                   Dim P = Panel()
                                   Answer(Folder & "Saved.cue")
+                                  Click(P.ToolStripSaveAs)
+                                  Assert.Equal(Read("CueList.cue"), Read("Saved.cue"))
+                                  ' Over an existing file, once the dialog's question is answered.
+                                  File.WriteAllText(Folder & "Saved.cue", "")
+                                  Answer(Folder & "Saved.cue", "OK")
                                   Click(P.ToolStripSaveAs)
                                   Assert.Equal(Read("CueList.cue"), Read("Saved.cue"))
                               End Sub)
@@ -239,8 +255,16 @@ Public Class PatchTest
         Dim Before As String() = Directory.GetFiles(Printed)
         Run(Settings("[Settings]" & vbLf & "PrintStart=2" & vbLf & "PrintStop=5" & vbLf), Cues, Sub()
                                                                                                    Dim P = Panel()
+                                                                                                   Dim Previewed As New List(Of Boolean)
+                                                                                                   AddHandler P.PrintDocument1.PrintPage, Sub() Previewed.Add(P.PrintDocument1.PrintController.IsPreview)
+                                                                                                   ' Preview, Print and Preview again in one opening: each goes where it should.
+                                                                                                   Answer("Close")
+                                                                                                   Click(P.ToolStripButton5)
                                                                                                    Answer("OK")
                                                                                                    Click(P.ToolStripButton4)
+                                                                                                   Answer("Close")
+                                                                                                   Click(P.ToolStripButton5)
+                                                                                                   Assert.Equal({True, False, True}, Previewed)
                                                                                                End Sub)
         Assert.True(WaitFor(Function() Directory.GetFiles(Printed).Except(Before).Any(), 30))
         Dim Pdf As String = Directory.GetFiles(Printed).Except(Before).Single()
@@ -281,8 +305,10 @@ Public Class PatchTest
                                   Assert.Equal("Q", Setting("Shortcuts", "Save"))
                                   Raise(Main, "KeyUp", New KeyEventArgs(Keys.Q))
                                   Assert.Equal("Save Cue: ", Main.StatusWindow.Text)
-                                  Raise(P.txtSave, "MouseDown", New MouseEventArgs(MouseButtons.Right, 1, 2, 2, 0))
-                                  Click(P.ClearToolStripMenuItem)
+                                  ' Clear, the first item of the menu that a right-click on the box opens at the pointer;
+                                  ' then a click aside, which would close any other menu.
+                                  Dim Aside As Drawing.Point = P.GroupBox1.PointToScreen(New Drawing.Point(2, 2))
+                                  MouseClick(P.txtSave, New Drawing.Point(P.txtSave.Width \ 2, P.txtSave.Height \ 2), 3, String.Format("mousemove_relative 20 10 click 1 sleep 0.3 mousemove {0} {1} click 1", Aside.X, Aside.Y))
                                   Assert.Equal("", P.txtSave.Text)
                                   Assert.Equal("", Setting("Shortcuts", "Save"))
                                   Assert.Equal("", Main.SaveMap)
@@ -306,6 +332,10 @@ Public Class PatchTest
                                   Raise(P.txtBump6, "KeyUp", New KeyEventArgs(Keys.R))
                                   Assert.Equal("", P.txtRecall.Text)
                                   Assert.Equal("R", P.txtBump6.Text)
+                                  ' Recall keeps the key nowhere: not in Settings.ini, not on the console.
+                                  Assert.Equal("", Setting("Shortcuts", "Recall"))
+                                  Assert.Equal("", Main.RecallMap)
+                                  Assert.Equal("R", Setting("Shortcuts", "Bump6"))
                                   Raise(P.txtDelete, "KeyUp", New KeyEventArgs(Keys.R))
                                   Assert.Equal("", P.txtBump6.Text)
                                   Assert.Equal("R", Main.DeleteMap)
