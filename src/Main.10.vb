@@ -44,6 +44,7 @@ Partial Public Class Main
                     RankChange3(DoubleChi) = RankU
                     DMXArr(SubArr11(SubI) - 1) = Values1(DoubleChi)
                 ElseIf FinalValue >= Values1(DoubleChi) And RankChange1(DoubleChi) <> RankU Then
+                    If RankChange2(DoubleChi) <> RankU Then Values3(DoubleChi) = Values2(DoubleChi) : RankChange3(DoubleChi) = RankChange2(DoubleChi)
                     Values2(DoubleChi) = Values1(DoubleChi)
                     Values1(DoubleChi) = FinalValue
                     RankChange2(DoubleChi) = RankChange1(DoubleChi)
@@ -118,6 +119,7 @@ Partial Public Class Main
                     RankChange3(DoubleChi) = RankU
                     DMXArr(SubArr12(SubI) - 1) = Values1(DoubleChi)
                 ElseIf FinalValue >= Values1(DoubleChi) And RankChange1(DoubleChi) <> RankU Then
+                    If RankChange2(DoubleChi) <> RankU Then Values3(DoubleChi) = Values2(DoubleChi) : RankChange3(DoubleChi) = RankChange2(DoubleChi)
                     Values2(DoubleChi) = Values1(DoubleChi)
                     Values1(DoubleChi) = FinalValue
                     RankChange2(DoubleChi) = RankChange1(DoubleChi)
@@ -190,6 +192,7 @@ Partial Public Class Main
                     RankChange3(DoubleChi) = RankU
                     DMXArr(SubArr13(SubI) - 1) = Values1(DoubleChi)
                 ElseIf FinalValue >= Values1(DoubleChi) And RankChange1(DoubleChi) <> RankU Then
+                    If RankChange2(DoubleChi) <> RankU Then Values3(DoubleChi) = Values2(DoubleChi) : RankChange3(DoubleChi) = RankChange2(DoubleChi)
                     Values2(DoubleChi) = Values1(DoubleChi)
                     Values1(DoubleChi) = FinalValue
                     RankChange2(DoubleChi) = RankChange1(DoubleChi)

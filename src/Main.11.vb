@@ -55,6 +55,7 @@ Partial Public Class Main
                         ' Case: the fader is not top but now matches or beats the top level. It
                         ' swaps places with the old top.
                         If ((inputvalue >= Values1(arrpos)) And (RankChange1(arrpos) <> rankofStatus)) Then
+                            If RankChange2(arrpos) <> rankofStatus Then Values3(arrpos) = Values2(arrpos) : RankChange3(arrpos) = RankChange2(arrpos)
                             Values2(arrpos) = Values1(arrpos)
                             Values1(arrpos) = inputvalue
                             RankChange2(arrpos) = RankChange1(arrpos)
@@ -156,6 +157,7 @@ Partial Public Class Main
                         DMXArr(SubArr15(i) - 1) = Values1(arrpos)
                     Else
                         If ((inputvalue >= Values1(arrpos)) And (RankChange1(arrpos) <> rankofStatus)) Then
+                            If RankChange2(arrpos) <> rankofStatus Then Values3(arrpos) = Values2(arrpos) : RankChange3(arrpos) = RankChange2(arrpos)
                             Values2(arrpos) = Values1(arrpos)
                             Values1(arrpos) = inputvalue
                             RankChange2(arrpos) = RankChange1(arrpos)

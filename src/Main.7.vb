@@ -90,11 +90,11 @@ Partial Public Class Main
                     DMXArr(SubArr2(CurrentIterator) - 1) = Values1(DACDChanIndex)
                 ElseIf (CurrentChanSubPerc >= Values1(DACDChanIndex)) And (RankChange1(DACDChanIndex) <> StatusRank) Then
                     'Changes items if value is higher than highest registers.
+                    If RankChange2(DACDChanIndex) <> StatusRank Then Values3(DACDChanIndex) = Values2(DACDChanIndex) : RankChange3(DACDChanIndex) = RankChange2(DACDChanIndex)
                     Values2(DACDChanIndex) = Values1(DACDChanIndex)
                     ' A new top from a status that did not own it. The old top moves to the second
-                    ' slot, the old second-slot value and owner are overwritten, and the third
-                    ' slot is left as is. An equal value counts as beating the top because the
-                    ' test is >=.
+                    ' slot and, unless this status held the second, the old second moves to the
+                    ' third. An equal value counts as beating the top because the test is >=.
                     Values1(DACDChanIndex) = CurrentChanSubPerc
                     RankChange2(DACDChanIndex) = RankChange1(DACDChanIndex)
                     RankChange1(DACDChanIndex) = StatusRank
@@ -227,6 +227,7 @@ Partial Public Class Main
                     DMXArr(SubArr3(CurrentIterator) - 1) = Values1(DACDChanIndex)
                 ElseIf (CurrentChanSubPerc >= Values1(DACDChanIndex)) And (RankChange1(DACDChanIndex) <> StatusRank) Then
                     'Changes items if value is higher than highest registers.
+                    If RankChange2(DACDChanIndex) <> StatusRank Then Values3(DACDChanIndex) = Values2(DACDChanIndex) : RankChange3(DACDChanIndex) = RankChange2(DACDChanIndex)
                     Values2(DACDChanIndex) = Values1(DACDChanIndex)
                     Values1(DACDChanIndex) = CurrentChanSubPerc
                     RankChange2(DACDChanIndex) = RankChange1(DACDChanIndex)
@@ -347,6 +348,7 @@ Partial Public Class Main
                     DMXArr(SubArr4(CurrentIterator) - 1) = Values1(DACDChanIndex)
                 ElseIf (CurrentChanSubPerc >= Values1(DACDChanIndex)) And (RankChange1(DACDChanIndex) <> StatusRank) Then
                     'Changes items if value is higher than highest registers.
+                    If RankChange2(DACDChanIndex) <> StatusRank Then Values3(DACDChanIndex) = Values2(DACDChanIndex) : RankChange3(DACDChanIndex) = RankChange2(DACDChanIndex)
                     Values2(DACDChanIndex) = Values1(DACDChanIndex)
                     Values1(DACDChanIndex) = CurrentChanSubPerc
                     RankChange2(DACDChanIndex) = RankChange1(DACDChanIndex)

@@ -58,8 +58,9 @@ Partial Public Class Main
 
                 ElseIf DMXValue >= Values1(ArrIndex) And RankChange1(ArrIndex) <> Inhibitive_Mode Then
 
-                    ' It takes the top from a lower slot. The old top moves to slot 2, replacing
-                    ' slot 2's previous value and owner.
+                    ' It takes the top from a lower slot. The old top moves to slot 2, and slot 2's
+                    ' previous value and owner to slot 3 unless they were this fader's own.
+                    If RankChange2(ArrIndex) <> Inhibitive_Mode Then Values3(ArrIndex) = Values2(ArrIndex) : RankChange3(ArrIndex) = RankChange2(ArrIndex)
                     Values2(ArrIndex) = Values1(ArrIndex)
                     Values1(ArrIndex) = DMXValue
 
@@ -174,6 +175,7 @@ Partial Public Class Main
 
                 ElseIf DMXValue >= Values1(ArrIndex) And RankChange1(ArrIndex) <> Inhibitive_Mode Then
 
+                    If RankChange2(ArrIndex) <> Inhibitive_Mode Then Values3(ArrIndex) = Values2(ArrIndex) : RankChange3(ArrIndex) = RankChange2(ArrIndex)
                     Values2(ArrIndex) = Values1(ArrIndex)
                     Values1(ArrIndex) = DMXValue
 
@@ -277,6 +279,7 @@ Partial Public Class Main
 
                 ElseIf DMXValue >= Values1(ArrIndex) And RankChange1(ArrIndex) <> Inhibitive_Mode Then
 
+                    If RankChange2(ArrIndex) <> Inhibitive_Mode Then Values3(ArrIndex) = Values2(ArrIndex) : RankChange3(ArrIndex) = RankChange2(ArrIndex)
                     Values2(ArrIndex) = Values1(ArrIndex)
                     Values1(ArrIndex) = DMXValue
 

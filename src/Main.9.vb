@@ -50,6 +50,7 @@ Partial Public Class Main
                     RankChange3(DmxChan) = GblFDRNum
                     DMXArr(SubArr8(i) - 1) = Values1(DmxChan)
                 ElseIf FaderVal >= Values1(DmxChan) And RankChange1(DmxChan) <> GblFDRNum Then
+                    If RankChange2(DmxChan) <> GblFDRNum Then Values3(DmxChan) = Values2(DmxChan) : RankChange3(DmxChan) = RankChange2(DmxChan)
                     Values2(DmxChan) = Values1(DmxChan)
                     Values1(DmxChan) = FaderVal
                     RankChange2(DmxChan) = RankChange1(DmxChan)
@@ -122,6 +123,7 @@ Partial Public Class Main
                     RankChange3(DmxChan) = GblFDRNum
                     DMXArr(SubArr9(i) - 1) = Values1(DmxChan)
                 ElseIf FaderVal >= Values1(DmxChan) And RankChange1(DmxChan) <> GblFDRNum Then
+                    If RankChange2(DmxChan) <> GblFDRNum Then Values3(DmxChan) = Values2(DmxChan) : RankChange3(DmxChan) = RankChange2(DmxChan)
                     Values2(DmxChan) = Values1(DmxChan)
                     Values1(DmxChan) = FaderVal
                     RankChange2(DmxChan) = RankChange1(DmxChan)
@@ -190,6 +192,7 @@ Partial Public Class Main
                     RankChange3(DmxChan) = GblFDRNum
                     DMXArr(SubArr10(i) - 1) = Values1(DmxChan)
                 ElseIf FaderVal >= Values1(DmxChan) And RankChange1(DmxChan) <> GblFDRNum Then
+                    If RankChange2(DmxChan) <> GblFDRNum Then Values3(DmxChan) = Values2(DmxChan) : RankChange3(DmxChan) = RankChange2(DmxChan)
                     Values2(DmxChan) = Values1(DmxChan)
                     Values1(DmxChan) = FaderVal
                     RankChange2(DmxChan) = RankChange1(DmxChan)

@@ -204,6 +204,7 @@ Partial Public Class Main
                     DMXArr(SubArr1(i) - 1) = Values1(pntCompVal1)
 
                 ElseIf CompMatchVal >= Values1(pntCompVal1) And RankChange1(pntCompVal1) <> SlotNum Then
+                    If RankChange2(pntCompVal1) <> SlotNum Then Values3(pntCompVal1) = Values2(pntCompVal1) : RankChange3(pntCompVal1) = RankChange2(pntCompVal1)
                     Values2(pntCompVal1) = Values1(pntCompVal1)
                     Values1(pntCompVal1) = CompMatchVal
                     RankChange2(pntCompVal1) = RankChange1(pntCompVal1)

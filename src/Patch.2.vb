@@ -373,11 +373,14 @@ Partial Public Class Patch
             End If
         Next
         Main.ArrDoubleChannels = DoubleList
-        ' Values1 to Values3 are rebuilt with one zero per doubled channel, so their lengths match
-        ' DoubleList.
+        ' Values1 to Values3 and the RankChange lists are rebuilt with one zero per doubled
+        ' channel, so their lengths match DoubleList.
         Main.Values2.Clear()
         Main.Values1.Clear()
         Main.Values3.Clear()
+        Main.RankChange1.Clear()
+        Main.RankChange2.Clear()
+        Main.RankChange3.Clear()
         For I = 0 To DoubleList.Count - 1
             Main.Values2.Add(0)
             Main.Values1.Add(0)

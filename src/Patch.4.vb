@@ -157,11 +157,12 @@ Partial Public Class Patch
             ElseIf lstSubmasters.SelectedItem = "Submaster 15" And SubArr15.Contains(DelArray(I)) Then
                 SubPerc15.RemoveAt(SubArr15.IndexOf(DelArray(I)))
                 SubArr15.Remove(DelArray(I))
+            Else
+                Continue For
             End If
-            ' This shared-channel bookkeeping runs for every entered channel, whether or not the
-            ' selected submaster held it. DMX is zeroed only when the channel is in DoubleCheck
-            ' but not DoubleList. A channel whose count drops from 1 leaves DoubleList but stays
-            ' in DoubleCheck.
+            ' This shared-channel bookkeeping runs only for a channel that the selected submaster
+            ' held. DMX is zeroed only when the channel is in DoubleCheck but not DoubleList. A
+            ' channel whose count drops from 1 leaves DoubleList but stays in DoubleCheck.
             If DoubleCheck.Contains(DelArray(I)) And Not DoubleList.Contains(DelArray(I)) Then
                 ' If the channldes was already patched, we remove it from the double check array
                 DoubleCheck.Remove(DelArray(I))

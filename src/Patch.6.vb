@@ -127,6 +127,9 @@ Partial Public Class Patch
         Else
             Exit Sub
         End If
+        ' Every address goes dark first, so one patched before keeps no level; the reload at the
+        ' end sends channels 1 to 15 again.
+        Array.Clear(Main.DMXArr, 0, Main.DMXArr.Length)
         SubArr1.Clear()
         SubArr2.Clear()
         SubArr3.Clear()
@@ -346,8 +349,8 @@ Partial Public Class Patch
     Private Sub ListBox2_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ListBox2.KeyUp
         ' 46 is the Delete key. The row is removed from both lists to keep them aligned.
         If e.KeyValue = 46 Then 'Delete Key callback
-            If ListBox3.SelectedIndex = -1 Then Exit Sub
-            ListBox3.Items.RemoveAt(ListBox3.SelectedIndex)
+            If ListBox2.SelectedIndex = -1 Then Exit Sub
+            ListBox3.Items.RemoveAt(ListBox2.SelectedIndex)
             ListBox2.Items.RemoveAt(ListBox2.SelectedIndex)
             ReOrder()
         End If
@@ -532,7 +535,7 @@ Partial Public Class Patch
         Try
             ' And evaluates both sides, so non-numeric text throws InvalidCastException from CDbl,
             ' and that exception is caught below.
-            If answer.Length <= 3 And CDbl(answer) < 1000 Then
+            If answer.Length <= 3 And CDbl(answer) >= 1 And CDbl(answer) + ListBox2.Items.Count <= 1000 Then
                 StartNum = answer
                 INIWrite((App_Path() & "settings.ini"), "Settings", "StartCue", answer)
                 ReOrder()

@@ -58,6 +58,7 @@ Partial Public Class Patch
             e.Graphics.MeasureString(Mid(strPrint, FCharsPrinted + 1), Font, New SizeF(RSpace, LSpace), Format, CharsFit, LSize)
             e.Graphics.DrawString(Mid(strPrint, FCharsPrinted + 1), Font, Brushes.Black, RectPrint, Format)
             FCharsPrinted = FCharsPrinted + CharsFit
+            Format.Dispose() : Font.Dispose()
             'determine if we have more to print on another page'
             If FCharsPrinted < strPrint.Length Then e.HasMorePages = True Else e.HasMorePages = False : FCharsPrinted = 0
         End With
@@ -105,15 +106,11 @@ Partial Public Class Patch
                             INIAccess.INIDelete(App_Path() & "CueList.cue", zz)
                         Next
                     Else
-                        For i = 0 To cue2.GetUpperBound(0)
-                            If Not IsNumeric(cue2(i)) Then
-                                MsgBox("Invalid entry, please ensure that the entry is a numeric value.")
-                                Exit Sub
-                            End If
-                        Next
-                        For i = 0 To cue2.GetUpperBound(0)
-                            INIAccess.INIDelete(App_Path() & "CueList.cue", cue2(i))
-                        Next
+                        If Not IsNumeric(cue2(i1)) Then
+                            MsgBox("Invalid entry, please ensure that the entry is a numeric value.")
+                            Exit Sub
+                        End If
+                        INIAccess.INIDelete(App_Path() & "CueList.cue", cue2(i1))
                     End If
 
                 Next
@@ -267,8 +264,8 @@ cancel:
                         End If
                     End If
                 Next
+                MsgBox("Cue list reverted to " & strLoc)
             End If
-            MsgBox("Cue list reverted to " & strLoc)
         End If
         Main.PopulateArray()
         If Main.StatusCQ.Text = "Black" Then
@@ -312,10 +309,10 @@ cancel:
     End Sub
 
     Private Sub ToolStripDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripDelete.Click
-        If Not ListBox3.SelectedIndex = -1 Then
+        If Not ListBox2.SelectedIndex = -1 Then
             ' ListBox2 and ListBox3 are kept in step by index, so a removal from one is matched in
             ' the other.
-            ListBox3.Items.RemoveAt(ListBox3.SelectedIndex)
+            ListBox3.Items.RemoveAt(ListBox2.SelectedIndex)
             ListBox2.Items.RemoveAt(ListBox2.SelectedIndex)
             ReOrder()
         End If
@@ -327,7 +324,7 @@ cancel:
         ' the label itself.
         Dim strLabelNo As String = ListBox2.SelectedItem.ToString.Remove(4, ListBox2.SelectedItem.ToString.Length - 4)
         Dim strLabel As String = ListBox2.SelectedItem.ToString.Remove(0, 4)
-        Dim strCueNo As String = ListBox3.SelectedItem.ToString.Remove(4, ListBox2.SelectedItem.ToString.Length - 4)
+        Dim strCueNo As String = ListBox3.Items(ListBox2.SelectedIndex).ToString.Remove(4, ListBox2.SelectedItem.ToString.Length - 4)
 
         Dim strNewLabel As String = InputBox("Please enter the new label for this cue.", "", strLabel)
         ' Labels of up to 40 characters are accepted. An empty answer, which is also what InputBox

@@ -216,7 +216,7 @@ Partial Public Class Patch
             SystemSounds.Beep.Play()
             txtRecall.Text = Main.RecallMap
 
-        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ShiftKey Then
+        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             SystemSounds.Beep.Play()
 
             Return
@@ -242,7 +242,7 @@ Partial Public Class Patch
         ElseIf (e.KeyCode >= 96 And e.KeyCode <= 105) Then
             SystemSounds.Beep.Play()
             txtBump1.Text = Main.Bump1Map
-        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Then
+        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             SystemSounds.Beep.Play()
 
             Return
@@ -264,7 +264,7 @@ Partial Public Class Patch
         ElseIf (e.KeyCode >= 96 And e.KeyCode <= 105) Then
             SystemSounds.Beep.Play()
             txtBlack.Text = Main.BlackMap
-        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Then
+        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             SystemSounds.Beep.Play()
 
             Return
@@ -285,7 +285,7 @@ Partial Public Class Patch
         ElseIf (e.KeyCode >= 96 And e.KeyCode <= 105) Then
             SystemSounds.Beep.Play()
             txtBump10.Text = Main.Bump10Map
-        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Then
+        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             SystemSounds.Beep.Play()
 
             Return
@@ -304,7 +304,7 @@ Partial Public Class Patch
         ElseIf (e.KeyCode >= 96 And e.KeyCode <= 105) Then
             SystemSounds.Beep.Play()
             txtBump11.Text = Main.Bump11Map
-        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Then
+        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             SystemSounds.Beep.Play()
 
             Return
@@ -323,7 +323,7 @@ Partial Public Class Patch
         ElseIf (e.KeyCode >= 96 And e.KeyCode <= 105) Then
             SystemSounds.Beep.Play()
             txtBump12.Text = Main.Bump12Map
-        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Then
+        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             SystemSounds.Beep.Play()
 
             Return
@@ -342,7 +342,7 @@ Partial Public Class Patch
         ElseIf (e.KeyCode >= 96 And e.KeyCode <= 105) Then
             SystemSounds.Beep.Play()
             txtBump13.Text = Main.Bump13Map
-        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Then
+        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             SystemSounds.Beep.Play()
 
             Return
@@ -361,7 +361,7 @@ Partial Public Class Patch
         ElseIf (e.KeyCode >= 96 And e.KeyCode <= 105) Then
             SystemSounds.Beep.Play()
             txtBump14.Text = Main.Bump14Map
-        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Then
+        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             SystemSounds.Beep.Play()
 
             Return
@@ -380,7 +380,7 @@ Partial Public Class Patch
         ElseIf (e.KeyCode >= 96 And e.KeyCode <= 105) Then
             SystemSounds.Beep.Play()
             txtBump15.Text = Main.Bump15Map
-        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Then
+        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             SystemSounds.Beep.Play()
 
             Return
@@ -399,7 +399,7 @@ Partial Public Class Patch
         ElseIf (e.KeyCode >= 96 And e.KeyCode <= 105) Then
             SystemSounds.Beep.Play()
             txtBump2.Text = Main.Bump2Map
-        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Then
+        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             SystemSounds.Beep.Play()
 
             Return
@@ -419,7 +419,7 @@ Partial Public Class Patch
         ElseIf (e.KeyCode >= 96 And e.KeyCode <= 105) Then
             SystemSounds.Beep.Play()
             txtBump3.Text = Main.Bump3Map
-        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Then
+        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             SystemSounds.Beep.Play()
 
             Return
@@ -439,7 +439,7 @@ Partial Public Class Patch
         ElseIf (e.KeyCode >= 96 And e.KeyCode <= 105) Then
             SystemSounds.Beep.Play()
             txtBump4.Text = Main.Bump4Map
-        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Then
+        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             SystemSounds.Beep.Play()
 
             Return
@@ -458,7 +458,7 @@ Partial Public Class Patch
         ElseIf (e.KeyCode >= 96 And e.KeyCode <= 105) Then
             SystemSounds.Beep.Play()
             txtBump5.Text = Main.Bump5Map
-        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Then
+        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             SystemSounds.Beep.Play()
 
             Return
@@ -477,7 +477,7 @@ Partial Public Class Patch
         ElseIf (e.KeyCode >= 96 And e.KeyCode <= 105) Then
             SystemSounds.Beep.Play()
             txtBump6.Text = Main.Bump6Map
-        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Then
+        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             SystemSounds.Beep.Play()
 
             Return
@@ -497,7 +497,7 @@ Partial Public Class Patch
         ElseIf (e.KeyCode >= 96 And e.KeyCode <= 105) Then
             SystemSounds.Beep.Play()
             txtBump7.Text = Main.Bump7Map
-        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Then
+        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             SystemSounds.Beep.Play()
 
             Return
@@ -518,7 +518,7 @@ Partial Public Class Patch
         ElseIf (e.KeyCode >= 96 And e.KeyCode <= 105) Then
             SystemSounds.Beep.Play()
             txtBump8.Text = Main.Bump8Map
-        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Then
+        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             SystemSounds.Beep.Play()
 
             Return
@@ -537,7 +537,7 @@ Partial Public Class Patch
         ElseIf (e.KeyCode >= 96 And e.KeyCode <= 105) Then
             SystemSounds.Beep.Play()
             txtBump9.Text = Main.Bump9Map
-        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Then
+        ElseIf e.KeyData = Keys.Snapshot Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             SystemSounds.Beep.Play()
 
             Return

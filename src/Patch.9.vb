@@ -2,7 +2,8 @@ Partial Public Class Patch
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Captures a shortcut on key release. Digits are refused, as are PrintScreen and a bare Shift.
+    ''' Captures a shortcut on key release. Digits are refused, as are PrintScreen and a bare Shift,
+    ''' Ctrl or Alt, whose own release ends a combination such as Ctrl+R.
     ''' Any other key is taken from every other box, then saved to the INI and to Main.DeleteMap.
     ''' </summary>
     Private Sub txtDelete_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDelete.KeyUp
@@ -20,7 +21,7 @@ Partial Public Class Patch
         End If
         ' This compares KeyData, so it matches only the bare key with no modifier held. Unlike the
         ' digit cases, the box text is left as it is, and nothing is saved or cleared elsewhere.
-        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Then
+        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             System.Media.SystemSounds.Beep.Play()
             Exit Sub
         End If
@@ -50,7 +51,7 @@ Partial Public Class Patch
             txtEnter.Text = Main.EnterMap
             Exit Sub
         End If
-        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Then
+        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             System.Media.SystemSounds.Beep.Play()
             Exit Sub
         End If
@@ -75,7 +76,7 @@ Partial Public Class Patch
             txtExit.Text = Main.ExitMap
             Exit Sub
         End If
-        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Then
+        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             System.Media.SystemSounds.Beep.Play()
             Exit Sub
         End If
@@ -100,7 +101,7 @@ Partial Public Class Patch
             txtLabel.Text = Main.LabelMap
             Exit Sub
         End If
-        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Then
+        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             System.Media.SystemSounds.Beep.Play()
             Exit Sub
         End If
@@ -125,7 +126,7 @@ Partial Public Class Patch
             txtNext.Text = Main.NextMap
             Exit Sub
         End If
-        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Then
+        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             System.Media.SystemSounds.Beep.Play()
             Exit Sub
         End If
@@ -149,7 +150,7 @@ Partial Public Class Patch
             txtNo.Text = Main.NoMap
             Exit Sub
         End If
-        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Then
+        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             System.Media.SystemSounds.Beep.Play()
             Exit Sub
         End If
@@ -174,7 +175,7 @@ Partial Public Class Patch
             txtPrev.Text = Main.PrevMap
             Exit Sub
         End If
-        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Then
+        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             System.Media.SystemSounds.Beep.Play()
             Exit Sub
         End If
@@ -199,7 +200,7 @@ Partial Public Class Patch
             txtSave.Text = Main.SaveMap
             Exit Sub
         End If
-        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Then
+        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             System.Media.SystemSounds.Beep.Play()
             Exit Sub
         End If
@@ -224,7 +225,7 @@ Partial Public Class Patch
             txtTime.Text = Main.TimeMap
             Exit Sub
         End If
-        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Then
+        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             System.Media.SystemSounds.Beep.Play()
             Exit Sub
         End If
@@ -249,7 +250,7 @@ Partial Public Class Patch
             txtYes.Text = Main.YesMap
             Exit Sub
         End If
-        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Then
+        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             System.Media.SystemSounds.Beep.Play()
             Exit Sub
         End If
@@ -274,7 +275,7 @@ Partial Public Class Patch
             txtMenu.Text = Main.MenuMap
             Exit Sub
         End If
-        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Then
+        If e.KeyData = Keys.PrintScreen Or e.KeyData = Keys.ShiftKey Or e.KeyData = Keys.ControlKey Or e.KeyData = Keys.Menu Then
             System.Media.SystemSounds.Beep.Play()
             Exit Sub
         End If

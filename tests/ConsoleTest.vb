@@ -73,6 +73,19 @@ Public Class ConsoleTest
                                                     Drag(Main.Fader1, 700)
                                                     Assert.Equal(0, Frame()(19))
                                                 End Sub)
+        ' Three submasters faded up by a cue, each higher than the one before; a cue that takes the two higher ones
+        ' down leaves the first one's level.
+        Dim Three As String = String.Concat({1, 2, 3}.Select(Function(N) "[Submaster" & N & "]" & vbLf & "Channel0=20" & vbLf & "Percent0=1" & vbLf)) &
+                              "[ChannelsUsed]" & vbLf & "0=20" & vbLf & "[Doubles]" & vbLf & "0=20" & vbLf & "[DBLCount]" & vbLf & "0=2" & vbLf
+        Run(Three, Cue("1", 2, "") & Cue("2", 2, "", "50", "80", "FL") & Cue("3", 2, "", "50"), Sub()
+                                                                                              Dim Main = Ready()
+                                                                                              Click(Main.KeyRecall, Main.Key2, Main.KeyEnter)
+                                                                                              Assert.True(WaitFor(Function() Not Main.Timer1.Enabled))
+                                                                                              Assert.Equal(255, Frame()(19))
+                                                                                              Click(Main.KeyRecall, Main.Key3, Main.KeyEnter)
+                                                                                              Assert.True(WaitFor(Function() Not Main.Timer1.Enabled))
+                                                                                              Assert.Equal(128, Frame()(19))
+                                                                                          End Sub)
     End Sub
 
     <Fact>

@@ -81,6 +81,9 @@ Public Class PatchTest
                                   Dim Main As LightingConsole.Main = Nothing
                                   Dim P = Panel(Main)
                                   P.lstSubmasters.SelectedItem = "Submaster 2"
+                                  ' Removing it from a submaster that does not hold it changes nothing.
+                                  P.txtChannel.Text = "1"
+                                  Click(P.btnRemove)
                                   P.txtChannel.Text = "1"
                                   Click(P.btnAdd)
                                   Assert.Equal("1", Setting("Doubles", "0"))
@@ -108,6 +111,14 @@ Public Class PatchTest
                                   Assert.Contains("Submaster 15: [15 100%]", P.txtStatus.Text)
                                   Assert.Equal("15", Setting("ChannelsUsed", "14"))
                                   Assert.Equal(204, Frame()(0))
+                                  ' An address patched before goes dark.
+                                  P.lstSubmasters.SelectedItem = "Submaster 1"
+                                  P.txtChannel.Text = "20"
+                                  Click(P.btnAdd)
+                                  Assert.Equal(204, Frame()(19))
+                                  Answer("Yes")
+                                  Click(P.btn1to1)
+                                  Assert.Equal(0, Frame()(19))
                               End Sub)
     End Sub
 
@@ -146,7 +157,8 @@ Public Class PatchTest
                                   ' A plain click only selects the row.
                                   MouseClick(P.ListBox2, Row(P.ListBox2, 1))
                                   Assert.Equal({"010 Finale", "011 Opening", "012 Middle"}, Listed(P.ListBox2))
-                                  Raise(P.ListBox2, "KeyUp", New KeyEventArgs(Keys.Delete))
+                                  ' Delete takes the row that the arrow keys moved to.
+                                  MouseClick(P.ListBox2, Row(P.ListBox2, 0), 1, "key Down sleep 0.3 key Delete")
                                   Assert.Equal({"010 Finale", "011 Middle"}, Listed(P.ListBox2))
                                   MouseClick(P.ListBox2, Row(P.ListBox2, 0))
                                   Answer("Prologue")
@@ -329,6 +341,14 @@ Public Class PatchTest
                                       Assert.Equal("R", P.txtRecall.Text)
                                       Assert.Equal("R", Setting("Shortcuts", "Recall"))
                                   Next
+                                  ' Ctrl+W, then the release of Ctrl alone: the combination stays.
+                                  For Each Box As TextBox In {P.txtRecall, P.txtSave}
+                                      Raise(Box, "KeyUp", New KeyEventArgs(Keys.W Or Keys.Control))
+                                      Raise(Box, "KeyUp", New KeyEventArgs(Keys.ControlKey))
+                                      Assert.Equal("W, Control", Box.Text)
+                                  Next
+                                  Assert.Equal("W, Control", Main.SaveMap)
+                                  Raise(P.txtRecall, "KeyUp", New KeyEventArgs(Keys.R))
                                   Raise(P.txtBump6, "KeyUp", New KeyEventArgs(Keys.R))
                                   Assert.Equal("", P.txtRecall.Text)
                                   Assert.Equal("R", P.txtBump6.Text)
