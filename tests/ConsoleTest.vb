@@ -80,10 +80,10 @@ Public Class ConsoleTest
         Run(Three, Cue("1", 2, "") & Cue("2", 2, "", "50", "80", "FL") & Cue("3", 2, "", "50"), Sub()
                                                                                               Dim Main = Ready()
                                                                                               Click(Main.KeyRecall, Main.Key2, Main.KeyEnter)
-                                                                                              Assert.True(WaitFor(Function() Not Main.Timer1.Enabled))
+                                                                                              Assert.True(Faded(Main))
                                                                                               Assert.Equal(255, Frame()(19))
                                                                                               Click(Main.KeyRecall, Main.Key3, Main.KeyEnter)
-                                                                                              Assert.True(WaitFor(Function() Not Main.Timer1.Enabled))
+                                                                                              Assert.True(Faded(Main))
                                                                                               Assert.Equal(128, Frame()(19))
                                                                                           End Sub)
     End Sub
