@@ -11,7 +11,7 @@ Partial Public Class Main
         Dim CurrentIterator As Integer 'Basic iterator for main loop
         Dim StatusRank As Integer 'Current status rank
         Dim CurrentChanSubPerc As Integer
-        Dim DACDChanIndex As Integer
+        Dim ArrIndex As Integer
 
         'Development basis: Each subscribed status needs to be assigned a rank. This rank should be set
         'to the lowest unused number. To determing which has priority, the numbers should be arranged
@@ -45,11 +45,11 @@ Partial Public Class Main
         'Start parsing the main loop
         For CurrentIterator = 0 To SubArr2.Count - 1
 
-            'Check if the current channel is dim-able
+            'Check if the current channel is patched to more than one submaster
             If ArrDoubleChannels.Contains(CType(SubArr2.Item(CurrentIterator), Integer)) Then
 
-                'Get the basic index for the DACD
-                DACDChanIndex = ArrDoubleChannels.IndexOf(CType(SubArr2.Item(CurrentIterator), Integer))
+                'Get the index of the channel in the double channel lists
+                ArrIndex = ArrDoubleChannels.IndexOf(CType(SubArr2.Item(CurrentIterator), Integer))
 
                 'Gets the channel value inconjunction with the current level dimming
                 'Gives you outer value perspective. So any math related to this value is based on the
@@ -58,89 +58,89 @@ Partial Public Class Main
 
                 'Rank Analysis Beginning
 
-                If (CurrentChanSubPerc >= Values1(DACDChanIndex)) And (RankChange3(DACDChanIndex) = StatusRank) Then
+                If (CurrentChanSubPerc >= Values1(ArrIndex)) And (RankChange3(ArrIndex) = StatusRank) Then
                     'Changes items if the rank is the highest, but has been lowered.
-                    Values3(DACDChanIndex) = Values2(DACDChanIndex)
+                    Values3(ArrIndex) = Values2(ArrIndex)
                     ' Branch order matters: the first matching condition wins, so each later
                     ' branch relies on the earlier ones having failed. Here this status held the
                     ' third slot and now meets or beats the top, so every slot shifts down one.
                     ' The copies run from the bottom up so no value is overwritten before it is
                     ' copied. Example: 200/150/100 owned by 3/4/2; status 2 sets 220, giving
                     ' 220/200/150 owned by 2/3/4, with output 220.
-                    Values2(DACDChanIndex) = Values1(DACDChanIndex)
-                    Values1(DACDChanIndex) = CurrentChanSubPerc
-                    RankChange3(DACDChanIndex) = RankChange2(DACDChanIndex)
-                    RankChange2(DACDChanIndex) = RankChange1(DACDChanIndex)
-                    RankChange1(DACDChanIndex) = StatusRank
+                    Values2(ArrIndex) = Values1(ArrIndex)
+                    Values1(ArrIndex) = CurrentChanSubPerc
+                    RankChange3(ArrIndex) = RankChange2(ArrIndex)
+                    RankChange2(ArrIndex) = RankChange1(ArrIndex)
+                    RankChange1(ArrIndex) = StatusRank
                     ' Only the branches that change Values1 write the output. The others leave the
                     ' channel at its unchanged top level.
                     DMXArr(SubArr2(CurrentIterator) - 1) = CurrentChanSubPerc
-                ElseIf (CurrentChanSubPerc <= Values3(DACDChanIndex)) And (RankChange1(DACDChanIndex) = StatusRank) Then
+                ElseIf (CurrentChanSubPerc <= Values3(ArrIndex)) And (RankChange1(ArrIndex) = StatusRank) Then
                     'Changes items if the rank is the highest, but has beeb lowered to lowest level
-                    Values1(DACDChanIndex) = Values2(DACDChanIndex)
+                    Values1(ArrIndex) = Values2(ArrIndex)
                     ' This status owned the top but dropped to or below the third level, so the
                     ' other two move up and it takes the bottom. Example: 200/150/100 owned by
                     ' 2/3/4; status 2 sets 80, giving 150/100/80 owned by 3/4/2, and the output
                     ' falls to 150.
-                    Values2(DACDChanIndex) = Values3(DACDChanIndex)
-                    Values3(DACDChanIndex) = CurrentChanSubPerc
-                    RankChange1(DACDChanIndex) = RankChange2(DACDChanIndex)
-                    RankChange2(DACDChanIndex) = RankChange3(DACDChanIndex)
-                    RankChange3(DACDChanIndex) = StatusRank
-                    DMXArr(SubArr2(CurrentIterator) - 1) = Values1(DACDChanIndex)
-                ElseIf (CurrentChanSubPerc >= Values1(DACDChanIndex)) And (RankChange1(DACDChanIndex) <> StatusRank) Then
+                    Values2(ArrIndex) = Values3(ArrIndex)
+                    Values3(ArrIndex) = CurrentChanSubPerc
+                    RankChange1(ArrIndex) = RankChange2(ArrIndex)
+                    RankChange2(ArrIndex) = RankChange3(ArrIndex)
+                    RankChange3(ArrIndex) = StatusRank
+                    DMXArr(SubArr2(CurrentIterator) - 1) = Values1(ArrIndex)
+                ElseIf (CurrentChanSubPerc >= Values1(ArrIndex)) And (RankChange1(ArrIndex) <> StatusRank) Then
                     'Changes items if value is higher than highest registers.
-                    If RankChange2(DACDChanIndex) <> StatusRank Then Values3(DACDChanIndex) = Values2(DACDChanIndex) : RankChange3(DACDChanIndex) = RankChange2(DACDChanIndex)
-                    Values2(DACDChanIndex) = Values1(DACDChanIndex)
+                    If RankChange2(ArrIndex) <> StatusRank Then Values3(ArrIndex) = Values2(ArrIndex) : RankChange3(ArrIndex) = RankChange2(ArrIndex)
+                    Values2(ArrIndex) = Values1(ArrIndex)
                     ' A new top from a status that did not own it. The old top moves to the second
                     ' slot and, unless this status held the second, the old second moves to the
                     ' third. An equal value counts as beating the top because the test is >=.
-                    Values1(DACDChanIndex) = CurrentChanSubPerc
-                    RankChange2(DACDChanIndex) = RankChange1(DACDChanIndex)
-                    RankChange1(DACDChanIndex) = StatusRank
+                    Values1(ArrIndex) = CurrentChanSubPerc
+                    RankChange2(ArrIndex) = RankChange1(ArrIndex)
+                    RankChange1(ArrIndex) = StatusRank
                     DMXArr(SubArr2(CurrentIterator) - 1) = CurrentChanSubPerc
-                ElseIf (CurrentChanSubPerc >= Values2(DACDChanIndex)) And (RankChange1(DACDChanIndex) = StatusRank) Then
+                ElseIf (CurrentChanSubPerc >= Values2(ArrIndex)) And (RankChange1(ArrIndex) = StatusRank) Then
                     'Alters if the second highest value is being varied by the rank
-                    Values1(DACDChanIndex) = CurrentChanSubPerc
+                    Values1(ArrIndex) = CurrentChanSubPerc
                     ' The top owner moved but is still at or above the second level, so only its
                     ' value and the output change.
                     DMXArr(SubArr2(CurrentIterator) - 1) = CurrentChanSubPerc
-                ElseIf (CurrentChanSubPerc >= Values2(DACDChanIndex)) And (RankChange2(DACDChanIndex) <> StatusRank) Then
+                ElseIf (CurrentChanSubPerc >= Values2(ArrIndex)) And (RankChange2(ArrIndex) <> StatusRank) Then
                     'Alters if the value is higher than the second highest register's value
-                    Values3(DACDChanIndex) = Values2(DACDChanIndex)
+                    Values3(ArrIndex) = Values2(ArrIndex)
                     ' Only reached below Values1, so the output stays as it is. The old second
                     ' entry drops to third and the old third is overwritten.
-                    Values2(DACDChanIndex) = CurrentChanSubPerc
-                    RankChange3(DACDChanIndex) = RankChange2(DACDChanIndex)
-                    RankChange2(DACDChanIndex) = StatusRank
-                ElseIf (CurrentChanSubPerc >= Values3(DACDChanIndex)) And (RankChange2(DACDChanIndex) = StatusRank) Then
+                    Values2(ArrIndex) = CurrentChanSubPerc
+                    RankChange3(ArrIndex) = RankChange2(ArrIndex)
+                    RankChange2(ArrIndex) = StatusRank
+                ElseIf (CurrentChanSubPerc >= Values3(ArrIndex)) And (RankChange2(ArrIndex) = StatusRank) Then
                     'Alters if the current value is less than the highest register's level but more than the 2nd highest.
-                    Values2(DACDChanIndex) = CurrentChanSubPerc
-                ElseIf (CurrentChanSubPerc >= Values3(DACDChanIndex)) And (RankChange1(DACDChanIndex) = StatusRank) Then
+                    Values2(ArrIndex) = CurrentChanSubPerc
+                ElseIf (CurrentChanSubPerc >= Values3(ArrIndex)) And (RankChange1(ArrIndex) = StatusRank) Then
                     'Alters if the current value is less than highest but more than the 'third' highest register, but second highes register's level.
-                    Values1(DACDChanIndex) = Values2(DACDChanIndex)
+                    Values1(ArrIndex) = Values2(ArrIndex)
                     ' The top owner fell between the third and second levels. The old second
                     ' becomes the top and is sent out, and this status takes the second slot.
                     ' Example: 200/150/100 owned by 2/3/4; status 2 sets 120, giving 150/120/100
                     ' owned by 3/2/4, with output 150.
-                    Values2(DACDChanIndex) = CurrentChanSubPerc
-                    RankChange1(DACDChanIndex) = RankChange2(DACDChanIndex)
-                    RankChange2(DACDChanIndex) = StatusRank
-                    DMXArr(SubArr2(CurrentIterator) - 1) = Values1(DACDChanIndex)
-                ElseIf (CurrentChanSubPerc <= Values3(DACDChanIndex)) And (RankChange2(DACDChanIndex) = StatusRank) Then
+                    Values2(ArrIndex) = CurrentChanSubPerc
+                    RankChange1(ArrIndex) = RankChange2(ArrIndex)
+                    RankChange2(ArrIndex) = StatusRank
+                    DMXArr(SubArr2(CurrentIterator) - 1) = Values1(ArrIndex)
+                ElseIf (CurrentChanSubPerc <= Values3(ArrIndex)) And (RankChange2(ArrIndex) = StatusRank) Then
                     'Changes if the 'third' highest register, but ranked second highest is set to lower level.
-                    Values2(DACDChanIndex) = Values3(DACDChanIndex)
+                    Values2(ArrIndex) = Values3(ArrIndex)
                     ' The second-slot owner dropped to or below the third level, so the two lower
                     ' slots trade places.
-                    Values3(DACDChanIndex) = CurrentChanSubPerc
-                    RankChange2(DACDChanIndex) = RankChange3(DACDChanIndex)
-                    RankChange3(DACDChanIndex) = StatusRank
+                    Values3(ArrIndex) = CurrentChanSubPerc
+                    RankChange2(ArrIndex) = RankChange3(ArrIndex)
+                    RankChange3(ArrIndex) = StatusRank
                 Else
                     'Else use the current value as the lowest register and 3rd highest and set the rank to the third.
-                    Values3(DACDChanIndex) = CurrentChanSubPerc
+                    Values3(ArrIndex) = CurrentChanSubPerc
                     ' Everything else lands here, including a status that owns no slot and falls
                     ' below the second level. It overwrites the third slot and its owner.
-                    RankChange3(DACDChanIndex) = StatusRank
+                    RankChange3(ArrIndex) = StatusRank
                 End If
 
             Else
@@ -162,7 +162,7 @@ Partial Public Class Main
         Dim CurrentIterator As Integer 'Basic iterator for main loop
         Dim StatusRank As Integer 'Current status rank 
         Dim CurrentChanSubPerc As Integer
-        Dim DACDChanIndex As Integer
+        Dim ArrIndex As Integer
 
         'Development basis: Each subscribed status needs to be assigned a rank. This rank should be set
         'to the lowest unused number. To determing which has priority, the numbers should be arranged
@@ -192,11 +192,11 @@ Partial Public Class Main
         'Start parsing the main loop
         For CurrentIterator = 0 To SubArr3.Count - 1
 
-            'Check if the current channel is dim-able
+            'Check if the current channel is patched to more than one submaster
             If ArrDoubleChannels.Contains(CType(SubArr3.Item(CurrentIterator), Integer)) Then
 
-                'Get the basic index for the DACD
-                DACDChanIndex = ArrDoubleChannels.IndexOf(CType(SubArr3.Item(CurrentIterator), Integer))
+                'Get the index of the channel in the double channel lists
+                ArrIndex = ArrDoubleChannels.IndexOf(CType(SubArr3.Item(CurrentIterator), Integer))
 
                 'Gets the channel value inconjunction with the current level dimming
                 'Gives you outer value perspective. So any math related to this value is based on the
@@ -205,64 +205,64 @@ Partial Public Class Main
 
                 'Rank Analysis Beginning
 
-                If (CurrentChanSubPerc >= Values1(DACDChanIndex)) And (RankChange3(DACDChanIndex) = StatusRank) Then
+                If (CurrentChanSubPerc >= Values1(ArrIndex)) And (RankChange3(ArrIndex) = StatusRank) Then
                     'Changes items if the rank is the highest, but has been lowered.
-                    Values3(DACDChanIndex) = Values2(DACDChanIndex)
+                    Values3(ArrIndex) = Values2(ArrIndex)
                     ' Same branch order and slot shifts as the Status2 handler. Each Values entry
                     ' and its RankChange entry move together so owners stay matched to levels.
-                    Values2(DACDChanIndex) = Values1(DACDChanIndex)
-                    Values1(DACDChanIndex) = CurrentChanSubPerc
-                    RankChange3(DACDChanIndex) = RankChange2(DACDChanIndex)
-                    RankChange2(DACDChanIndex) = RankChange1(DACDChanIndex)
-                    RankChange1(DACDChanIndex) = StatusRank
+                    Values2(ArrIndex) = Values1(ArrIndex)
+                    Values1(ArrIndex) = CurrentChanSubPerc
+                    RankChange3(ArrIndex) = RankChange2(ArrIndex)
+                    RankChange2(ArrIndex) = RankChange1(ArrIndex)
+                    RankChange1(ArrIndex) = StatusRank
                     DMXArr(SubArr3(CurrentIterator) - 1) = CurrentChanSubPerc
-                ElseIf (CurrentChanSubPerc <= Values3(DACDChanIndex)) And (RankChange1(DACDChanIndex) = StatusRank) Then
+                ElseIf (CurrentChanSubPerc <= Values3(ArrIndex)) And (RankChange1(ArrIndex) = StatusRank) Then
                     'Changes items if the rank is the highest, but has beeb lowered to lowest level
-                    Values1(DACDChanIndex) = Values2(DACDChanIndex)
-                    Values2(DACDChanIndex) = Values3(DACDChanIndex)
-                    Values3(DACDChanIndex) = CurrentChanSubPerc
-                    RankChange1(DACDChanIndex) = RankChange2(DACDChanIndex)
-                    RankChange2(DACDChanIndex) = RankChange3(DACDChanIndex)
-                    RankChange3(DACDChanIndex) = StatusRank
-                    DMXArr(SubArr3(CurrentIterator) - 1) = Values1(DACDChanIndex)
-                ElseIf (CurrentChanSubPerc >= Values1(DACDChanIndex)) And (RankChange1(DACDChanIndex) <> StatusRank) Then
+                    Values1(ArrIndex) = Values2(ArrIndex)
+                    Values2(ArrIndex) = Values3(ArrIndex)
+                    Values3(ArrIndex) = CurrentChanSubPerc
+                    RankChange1(ArrIndex) = RankChange2(ArrIndex)
+                    RankChange2(ArrIndex) = RankChange3(ArrIndex)
+                    RankChange3(ArrIndex) = StatusRank
+                    DMXArr(SubArr3(CurrentIterator) - 1) = Values1(ArrIndex)
+                ElseIf (CurrentChanSubPerc >= Values1(ArrIndex)) And (RankChange1(ArrIndex) <> StatusRank) Then
                     'Changes items if value is higher than highest registers.
-                    If RankChange2(DACDChanIndex) <> StatusRank Then Values3(DACDChanIndex) = Values2(DACDChanIndex) : RankChange3(DACDChanIndex) = RankChange2(DACDChanIndex)
-                    Values2(DACDChanIndex) = Values1(DACDChanIndex)
-                    Values1(DACDChanIndex) = CurrentChanSubPerc
-                    RankChange2(DACDChanIndex) = RankChange1(DACDChanIndex)
-                    RankChange1(DACDChanIndex) = StatusRank
+                    If RankChange2(ArrIndex) <> StatusRank Then Values3(ArrIndex) = Values2(ArrIndex) : RankChange3(ArrIndex) = RankChange2(ArrIndex)
+                    Values2(ArrIndex) = Values1(ArrIndex)
+                    Values1(ArrIndex) = CurrentChanSubPerc
+                    RankChange2(ArrIndex) = RankChange1(ArrIndex)
+                    RankChange1(ArrIndex) = StatusRank
                     DMXArr(SubArr3(CurrentIterator) - 1) = CurrentChanSubPerc
-                ElseIf (CurrentChanSubPerc >= Values2(DACDChanIndex)) And (RankChange1(DACDChanIndex) = StatusRank) Then
+                ElseIf (CurrentChanSubPerc >= Values2(ArrIndex)) And (RankChange1(ArrIndex) = StatusRank) Then
                     'Alters if the second highest value is being varied by the rank
-                    Values1(DACDChanIndex) = CurrentChanSubPerc
+                    Values1(ArrIndex) = CurrentChanSubPerc
                     DMXArr(SubArr3(CurrentIterator) - 1) = CurrentChanSubPerc
-                ElseIf (CurrentChanSubPerc >= Values2(DACDChanIndex)) And (RankChange2(DACDChanIndex) <> StatusRank) Then
+                ElseIf (CurrentChanSubPerc >= Values2(ArrIndex)) And (RankChange2(ArrIndex) <> StatusRank) Then
                     'Alters if the value is higher than the second highest register's value
-                    Values3(DACDChanIndex) = Values2(DACDChanIndex)
-                    Values2(DACDChanIndex) = CurrentChanSubPerc
-                    RankChange3(DACDChanIndex) = RankChange2(DACDChanIndex)
-                    RankChange2(DACDChanIndex) = StatusRank
-                ElseIf (CurrentChanSubPerc >= Values3(DACDChanIndex)) And (RankChange2(DACDChanIndex) = StatusRank) Then
+                    Values3(ArrIndex) = Values2(ArrIndex)
+                    Values2(ArrIndex) = CurrentChanSubPerc
+                    RankChange3(ArrIndex) = RankChange2(ArrIndex)
+                    RankChange2(ArrIndex) = StatusRank
+                ElseIf (CurrentChanSubPerc >= Values3(ArrIndex)) And (RankChange2(ArrIndex) = StatusRank) Then
                     'Alters if the current value is less than the highest register's level but more than the 2nd highest.
-                    Values2(DACDChanIndex) = CurrentChanSubPerc
-                ElseIf (CurrentChanSubPerc >= Values3(DACDChanIndex)) And (RankChange1(DACDChanIndex) = StatusRank) Then
+                    Values2(ArrIndex) = CurrentChanSubPerc
+                ElseIf (CurrentChanSubPerc >= Values3(ArrIndex)) And (RankChange1(ArrIndex) = StatusRank) Then
                     'Alters if the current value is less than highest but more than the 'third' highest register, but second highes register's level.
-                    Values1(DACDChanIndex) = Values2(DACDChanIndex)
-                    Values2(DACDChanIndex) = CurrentChanSubPerc
-                    RankChange1(DACDChanIndex) = RankChange2(DACDChanIndex)
-                    RankChange2(DACDChanIndex) = StatusRank
-                    DMXArr(SubArr3(CurrentIterator) - 1) = Values1(DACDChanIndex)
-                ElseIf (CurrentChanSubPerc <= Values3(DACDChanIndex)) And (RankChange2(DACDChanIndex) = StatusRank) Then
+                    Values1(ArrIndex) = Values2(ArrIndex)
+                    Values2(ArrIndex) = CurrentChanSubPerc
+                    RankChange1(ArrIndex) = RankChange2(ArrIndex)
+                    RankChange2(ArrIndex) = StatusRank
+                    DMXArr(SubArr3(CurrentIterator) - 1) = Values1(ArrIndex)
+                ElseIf (CurrentChanSubPerc <= Values3(ArrIndex)) And (RankChange2(ArrIndex) = StatusRank) Then
                     'Changes if the 'third' highest register, but ranked second highest is set to lower level.
-                    Values2(DACDChanIndex) = Values3(DACDChanIndex)
-                    Values3(DACDChanIndex) = CurrentChanSubPerc
-                    RankChange2(DACDChanIndex) = RankChange3(DACDChanIndex)
-                    RankChange3(DACDChanIndex) = StatusRank
+                    Values2(ArrIndex) = Values3(ArrIndex)
+                    Values3(ArrIndex) = CurrentChanSubPerc
+                    RankChange2(ArrIndex) = RankChange3(ArrIndex)
+                    RankChange3(ArrIndex) = StatusRank
                 Else
                     'Else use the current value as the lowest register and 3rd highest and set the rank to the third.
-                    Values3(DACDChanIndex) = CurrentChanSubPerc
-                    RankChange3(DACDChanIndex) = StatusRank
+                    Values3(ArrIndex) = CurrentChanSubPerc
+                    RankChange3(ArrIndex) = StatusRank
                 End If
 
             Else
@@ -283,7 +283,7 @@ Partial Public Class Main
         Dim CurrentIterator As Integer 'Basic iterator for main loop
         Dim StatusRank As Integer 'Current status rank
         Dim CurrentChanSubPerc As Integer
-        Dim DACDChanIndex As Integer
+        Dim ArrIndex As Integer
 
         'Development basis: Each subscribed status needs to be assigned a rank. This rank should be set
         'to the lowest unused number. To determing which has priority, the numbers should be arranged
@@ -313,11 +313,11 @@ Partial Public Class Main
         'Start parsing the main loop
         For CurrentIterator = 0 To SubArr4.Count - 1
 
-            'Check if the current channel is dim-able
+            'Check if the current channel is patched to more than one submaster
             If ArrDoubleChannels.Contains(CType(SubArr4.Item(CurrentIterator), Integer)) Then
 
-                'Get the basic index for the DACD
-                DACDChanIndex = ArrDoubleChannels.IndexOf(CType(SubArr4.Item(CurrentIterator), Integer))
+                'Get the index of the channel in the double channel lists
+                ArrIndex = ArrDoubleChannels.IndexOf(CType(SubArr4.Item(CurrentIterator), Integer))
 
                 'Gets the channel value inconjunction with the current level dimming
                 'Gives you outer value perspective. So any math related to this value is based on the
@@ -326,64 +326,64 @@ Partial Public Class Main
 
                 'Rank Analysis Beginning
 
-                If (CurrentChanSubPerc >= Values1(DACDChanIndex)) And (RankChange3(DACDChanIndex) = StatusRank) Then
+                If (CurrentChanSubPerc >= Values1(ArrIndex)) And (RankChange3(ArrIndex) = StatusRank) Then
                     'Changes items if the rank is the highest, but has been lowered.
-                    Values3(DACDChanIndex) = Values2(DACDChanIndex)
+                    Values3(ArrIndex) = Values2(ArrIndex)
                     ' Same branch order and slot shifts as the Status2 handler. Each Values entry
                     ' and its RankChange entry move together so owners stay matched to levels.
-                    Values2(DACDChanIndex) = Values1(DACDChanIndex)
-                    Values1(DACDChanIndex) = CurrentChanSubPerc
-                    RankChange3(DACDChanIndex) = RankChange2(DACDChanIndex)
-                    RankChange2(DACDChanIndex) = RankChange1(DACDChanIndex)
-                    RankChange1(DACDChanIndex) = StatusRank
+                    Values2(ArrIndex) = Values1(ArrIndex)
+                    Values1(ArrIndex) = CurrentChanSubPerc
+                    RankChange3(ArrIndex) = RankChange2(ArrIndex)
+                    RankChange2(ArrIndex) = RankChange1(ArrIndex)
+                    RankChange1(ArrIndex) = StatusRank
                     DMXArr(SubArr4(CurrentIterator) - 1) = CurrentChanSubPerc
-                ElseIf (CurrentChanSubPerc <= Values3(DACDChanIndex)) And (RankChange1(DACDChanIndex) = StatusRank) Then
+                ElseIf (CurrentChanSubPerc <= Values3(ArrIndex)) And (RankChange1(ArrIndex) = StatusRank) Then
                     'Changes items if the rank is the highest, but has beeb lowered to lowest level
-                    Values1(DACDChanIndex) = Values2(DACDChanIndex)
-                    Values2(DACDChanIndex) = Values3(DACDChanIndex)
-                    Values3(DACDChanIndex) = CurrentChanSubPerc
-                    RankChange1(DACDChanIndex) = RankChange2(DACDChanIndex)
-                    RankChange2(DACDChanIndex) = RankChange3(DACDChanIndex)
-                    RankChange3(DACDChanIndex) = StatusRank
-                    DMXArr(SubArr4(CurrentIterator) - 1) = Values1(DACDChanIndex)
-                ElseIf (CurrentChanSubPerc >= Values1(DACDChanIndex)) And (RankChange1(DACDChanIndex) <> StatusRank) Then
+                    Values1(ArrIndex) = Values2(ArrIndex)
+                    Values2(ArrIndex) = Values3(ArrIndex)
+                    Values3(ArrIndex) = CurrentChanSubPerc
+                    RankChange1(ArrIndex) = RankChange2(ArrIndex)
+                    RankChange2(ArrIndex) = RankChange3(ArrIndex)
+                    RankChange3(ArrIndex) = StatusRank
+                    DMXArr(SubArr4(CurrentIterator) - 1) = Values1(ArrIndex)
+                ElseIf (CurrentChanSubPerc >= Values1(ArrIndex)) And (RankChange1(ArrIndex) <> StatusRank) Then
                     'Changes items if value is higher than highest registers.
-                    If RankChange2(DACDChanIndex) <> StatusRank Then Values3(DACDChanIndex) = Values2(DACDChanIndex) : RankChange3(DACDChanIndex) = RankChange2(DACDChanIndex)
-                    Values2(DACDChanIndex) = Values1(DACDChanIndex)
-                    Values1(DACDChanIndex) = CurrentChanSubPerc
-                    RankChange2(DACDChanIndex) = RankChange1(DACDChanIndex)
-                    RankChange1(DACDChanIndex) = StatusRank
+                    If RankChange2(ArrIndex) <> StatusRank Then Values3(ArrIndex) = Values2(ArrIndex) : RankChange3(ArrIndex) = RankChange2(ArrIndex)
+                    Values2(ArrIndex) = Values1(ArrIndex)
+                    Values1(ArrIndex) = CurrentChanSubPerc
+                    RankChange2(ArrIndex) = RankChange1(ArrIndex)
+                    RankChange1(ArrIndex) = StatusRank
                     DMXArr(SubArr4(CurrentIterator) - 1) = CurrentChanSubPerc
-                ElseIf (CurrentChanSubPerc >= Values2(DACDChanIndex)) And (RankChange1(DACDChanIndex) = StatusRank) Then
+                ElseIf (CurrentChanSubPerc >= Values2(ArrIndex)) And (RankChange1(ArrIndex) = StatusRank) Then
                     'Alters if the second highest value is being varied by the rank
-                    Values1(DACDChanIndex) = CurrentChanSubPerc
+                    Values1(ArrIndex) = CurrentChanSubPerc
                     DMXArr(SubArr4(CurrentIterator) - 1) = CurrentChanSubPerc
-                ElseIf (CurrentChanSubPerc >= Values2(DACDChanIndex)) And (RankChange2(DACDChanIndex) <> StatusRank) Then
+                ElseIf (CurrentChanSubPerc >= Values2(ArrIndex)) And (RankChange2(ArrIndex) <> StatusRank) Then
                     'Alters if the value is higher than the second highest register's value
-                    Values3(DACDChanIndex) = Values2(DACDChanIndex)
-                    Values2(DACDChanIndex) = CurrentChanSubPerc
-                    RankChange3(DACDChanIndex) = RankChange2(DACDChanIndex)
-                    RankChange2(DACDChanIndex) = StatusRank
-                ElseIf (CurrentChanSubPerc >= Values3(DACDChanIndex)) And (RankChange2(DACDChanIndex) = StatusRank) Then
+                    Values3(ArrIndex) = Values2(ArrIndex)
+                    Values2(ArrIndex) = CurrentChanSubPerc
+                    RankChange3(ArrIndex) = RankChange2(ArrIndex)
+                    RankChange2(ArrIndex) = StatusRank
+                ElseIf (CurrentChanSubPerc >= Values3(ArrIndex)) And (RankChange2(ArrIndex) = StatusRank) Then
                     'Alters if the current value is less than the highest register's level but more than the 2nd highest.
-                    Values2(DACDChanIndex) = CurrentChanSubPerc
-                ElseIf (CurrentChanSubPerc >= Values3(DACDChanIndex)) And (RankChange1(DACDChanIndex) = StatusRank) Then
+                    Values2(ArrIndex) = CurrentChanSubPerc
+                ElseIf (CurrentChanSubPerc >= Values3(ArrIndex)) And (RankChange1(ArrIndex) = StatusRank) Then
                     'Alters if the current value is less than highest but more than the 'third' highest register, but second highes register's level.
-                    Values1(DACDChanIndex) = Values2(DACDChanIndex)
-                    Values2(DACDChanIndex) = CurrentChanSubPerc
-                    RankChange1(DACDChanIndex) = RankChange2(DACDChanIndex)
-                    RankChange2(DACDChanIndex) = StatusRank
-                    DMXArr(SubArr4(CurrentIterator) - 1) = Values1(DACDChanIndex)
-                ElseIf (CurrentChanSubPerc <= Values3(DACDChanIndex)) And (RankChange2(DACDChanIndex) = StatusRank) Then
+                    Values1(ArrIndex) = Values2(ArrIndex)
+                    Values2(ArrIndex) = CurrentChanSubPerc
+                    RankChange1(ArrIndex) = RankChange2(ArrIndex)
+                    RankChange2(ArrIndex) = StatusRank
+                    DMXArr(SubArr4(CurrentIterator) - 1) = Values1(ArrIndex)
+                ElseIf (CurrentChanSubPerc <= Values3(ArrIndex)) And (RankChange2(ArrIndex) = StatusRank) Then
                     'Changes if the 'third' highest register, but ranked second highest is set to lower level.
-                    Values2(DACDChanIndex) = Values3(DACDChanIndex)
-                    Values3(DACDChanIndex) = CurrentChanSubPerc
-                    RankChange2(DACDChanIndex) = RankChange3(DACDChanIndex)
-                    RankChange3(DACDChanIndex) = StatusRank
+                    Values2(ArrIndex) = Values3(ArrIndex)
+                    Values3(ArrIndex) = CurrentChanSubPerc
+                    RankChange2(ArrIndex) = RankChange3(ArrIndex)
+                    RankChange3(ArrIndex) = StatusRank
                 Else
                     'Else use the current value as the lowest register and 3rd highest and set the rank to the third.
-                    Values3(DACDChanIndex) = CurrentChanSubPerc
-                    RankChange3(DACDChanIndex) = StatusRank
+                    Values3(ArrIndex) = CurrentChanSubPerc
+                    RankChange3(ArrIndex) = StatusRank
                 End If
 
             Else

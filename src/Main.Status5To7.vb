@@ -6,7 +6,7 @@ Partial Public Class Main
         Dim Level As Integer
         Dim i As Integer
         ' This submaster's number is stored in the RankChange slots to mark which slot it owns.
-        Dim Inhibitive_Mode As Integer = 5
+        Dim StatusRank As Integer = 5
         Dim ArrIndex As Integer
         Dim DMXValue As Integer
         ' The text must be "FL" or a numeric percentage. Any other text, including an empty
@@ -26,7 +26,7 @@ Partial Public Class Main
                 DMXValue = ChanPerc5(i) * Level
                 ' Branch order matters. Each test relies on the ones above having failed, so this
                 ' submaster's current slot is settled before the broader value tests below it.
-                If DMXValue >= Values1(ArrIndex) And RankChange3(ArrIndex) = Inhibitive_Mode Then
+                If DMXValue >= Values1(ArrIndex) And RankChange3(ArrIndex) = StatusRank Then
 
                     ' This submaster rose from slot 3 to the top. Slots 1 and 2 shift down one and
                     ' the new level is sent out.
@@ -36,13 +36,13 @@ Partial Public Class Main
 
                     RankChange3(ArrIndex) = RankChange2(ArrIndex)
                     RankChange2(ArrIndex) = RankChange1(ArrIndex)
-                    RankChange1(ArrIndex) = Inhibitive_Mode
+                    RankChange1(ArrIndex) = StatusRank
 
                     ' The channel numbers are one-based. A channel numbered 0 would index -1 and
                     ' throw.
                     DMXArr(SubArr5(i) - 1) = DMXValue
 
-                ElseIf DMXValue <= Values3(ArrIndex) And RankChange1(ArrIndex) = Inhibitive_Mode Then
+                ElseIf DMXValue <= Values3(ArrIndex) And RankChange1(ArrIndex) = StatusRank Then
 
                     ' It fell from the top to the bottom. Slots 2 and 3 shift up and the former
                     ' second level becomes the output.
@@ -52,44 +52,44 @@ Partial Public Class Main
 
                     RankChange1(ArrIndex) = RankChange2(ArrIndex)
                     RankChange2(ArrIndex) = RankChange3(ArrIndex)
-                    RankChange3(ArrIndex) = Inhibitive_Mode
+                    RankChange3(ArrIndex) = StatusRank
 
                     DMXArr(SubArr5(i) - 1) = Values1(ArrIndex)
 
-                ElseIf DMXValue >= Values1(ArrIndex) And RankChange1(ArrIndex) <> Inhibitive_Mode Then
+                ElseIf DMXValue >= Values1(ArrIndex) And RankChange1(ArrIndex) <> StatusRank Then
 
                     ' It takes the top from a lower slot. The old top moves to slot 2, and slot 2's
                     ' previous value and owner to slot 3 unless they were this fader's own.
-                    If RankChange2(ArrIndex) <> Inhibitive_Mode Then Values3(ArrIndex) = Values2(ArrIndex) : RankChange3(ArrIndex) = RankChange2(ArrIndex)
+                    If RankChange2(ArrIndex) <> StatusRank Then Values3(ArrIndex) = Values2(ArrIndex) : RankChange3(ArrIndex) = RankChange2(ArrIndex)
                     Values2(ArrIndex) = Values1(ArrIndex)
                     Values1(ArrIndex) = DMXValue
 
                     RankChange2(ArrIndex) = RankChange1(ArrIndex)
-                    RankChange1(ArrIndex) = Inhibitive_Mode
+                    RankChange1(ArrIndex) = StatusRank
 
                     DMXArr(SubArr5(i) - 1) = DMXValue
 
-                ElseIf DMXValue >= Values2(ArrIndex) And RankChange1(ArrIndex) = Inhibitive_Mode Then
+                ElseIf DMXValue >= Values2(ArrIndex) And RankChange1(ArrIndex) = StatusRank Then
 
                     ' It is still the highest, so only its level changes in place.
                     Values1(ArrIndex) = DMXValue
 
                     DMXArr(SubArr5(i) - 1) = DMXValue
 
-                ElseIf DMXValue >= Values2(ArrIndex) And RankChange2(ArrIndex) <> Inhibitive_Mode Then
+                ElseIf DMXValue >= Values2(ArrIndex) And RankChange2(ArrIndex) <> StatusRank Then
 
                     ' It moves into slot 2. The top is unchanged, so nothing is written to DMXArr.
                     Values3(ArrIndex) = Values2(ArrIndex)
                     Values2(ArrIndex) = DMXValue
 
                     RankChange3(ArrIndex) = RankChange2(ArrIndex)
-                    RankChange2(ArrIndex) = Inhibitive_Mode
+                    RankChange2(ArrIndex) = StatusRank
 
-                ElseIf DMXValue >= Values3(ArrIndex) And RankChange2(ArrIndex) = Inhibitive_Mode Then
+                ElseIf DMXValue >= Values3(ArrIndex) And RankChange2(ArrIndex) = StatusRank Then
 
                     Values2(ArrIndex) = DMXValue
 
-                ElseIf DMXValue >= Values3(ArrIndex) And RankChange1(ArrIndex) = Inhibitive_Mode Then
+                ElseIf DMXValue >= Values3(ArrIndex) And RankChange1(ArrIndex) = StatusRank Then
 
                     ' It dropped below slot 2, so it swaps with slot 2 and the former second level
                     ' is sent out.
@@ -98,24 +98,24 @@ Partial Public Class Main
 
 
                     RankChange1(ArrIndex) = RankChange2(ArrIndex)
-                    RankChange2(ArrIndex) = Inhibitive_Mode
+                    RankChange2(ArrIndex) = StatusRank
 
                     DMXArr(SubArr5(i) - 1) = Values1(ArrIndex)
 
-                ElseIf DMXValue <= Values3(ArrIndex) And RankChange2(ArrIndex) = Inhibitive_Mode Then
+                ElseIf DMXValue <= Values3(ArrIndex) And RankChange2(ArrIndex) = StatusRank Then
 
                     ' It swaps down with slot 3, and the output is unchanged.
                     Values2(ArrIndex) = Values3(ArrIndex)
                     Values3(ArrIndex) = DMXValue
 
                     RankChange2(ArrIndex) = RankChange3(ArrIndex)
-                    RankChange3(ArrIndex) = Inhibitive_Mode
+                    RankChange3(ArrIndex) = StatusRank
                 Else
                     ' In the remaining case the level goes into slot 3 without changing the
                     ' output.
                     Values3(ArrIndex) = DMXValue
 
-                    RankChange3(ArrIndex) = Inhibitive_Mode
+                    RankChange3(ArrIndex) = StatusRank
                 End If
             Else
                 ' A channel that belongs only to this submaster is written straight from the
@@ -137,7 +137,7 @@ Partial Public Class Main
     Private Sub Status6_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Status6.TextChanged
         Dim Level As Integer
         Dim i As Integer
-        Dim Inhibitive_Mode As Integer = 6
+        Dim StatusRank As Integer = 6
         Dim ArrIndex As Integer
         Dim DMXValue As Integer
         If Not Status6.Text = "FL" Then
@@ -149,7 +149,7 @@ Partial Public Class Main
             If ArrDoubleChannels.Contains(CInt(SubArr6(i))) Then
                 ArrIndex = ArrDoubleChannels.IndexOf(CInt(SubArr6(i)))
                 DMXValue = ChanPerc6(i) * Level
-                If DMXValue >= Values1(ArrIndex) And RankChange3(ArrIndex) = Inhibitive_Mode Then
+                If DMXValue >= Values1(ArrIndex) And RankChange3(ArrIndex) = StatusRank Then
 
                     Values3(ArrIndex) = Values2(ArrIndex)
                     Values2(ArrIndex) = Values1(ArrIndex)
@@ -157,11 +157,11 @@ Partial Public Class Main
 
                     RankChange3(ArrIndex) = RankChange2(ArrIndex)
                     RankChange2(ArrIndex) = RankChange1(ArrIndex)
-                    RankChange1(ArrIndex) = Inhibitive_Mode
+                    RankChange1(ArrIndex) = StatusRank
 
                     DMXArr(SubArr6(i) - 1) = DMXValue
 
-                ElseIf DMXValue <= Values3(ArrIndex) And RankChange1(ArrIndex) = Inhibitive_Mode Then
+                ElseIf DMXValue <= Values3(ArrIndex) And RankChange1(ArrIndex) = StatusRank Then
 
                     Values1(ArrIndex) = Values2(ArrIndex)
                     Values2(ArrIndex) = Values3(ArrIndex)
@@ -169,61 +169,61 @@ Partial Public Class Main
 
                     RankChange1(ArrIndex) = RankChange2(ArrIndex)
                     RankChange2(ArrIndex) = RankChange3(ArrIndex)
-                    RankChange3(ArrIndex) = Inhibitive_Mode
+                    RankChange3(ArrIndex) = StatusRank
 
                     DMXArr(SubArr6(i) - 1) = Values1(ArrIndex)
 
-                ElseIf DMXValue >= Values1(ArrIndex) And RankChange1(ArrIndex) <> Inhibitive_Mode Then
+                ElseIf DMXValue >= Values1(ArrIndex) And RankChange1(ArrIndex) <> StatusRank Then
 
-                    If RankChange2(ArrIndex) <> Inhibitive_Mode Then Values3(ArrIndex) = Values2(ArrIndex) : RankChange3(ArrIndex) = RankChange2(ArrIndex)
+                    If RankChange2(ArrIndex) <> StatusRank Then Values3(ArrIndex) = Values2(ArrIndex) : RankChange3(ArrIndex) = RankChange2(ArrIndex)
                     Values2(ArrIndex) = Values1(ArrIndex)
                     Values1(ArrIndex) = DMXValue
 
                     RankChange2(ArrIndex) = RankChange1(ArrIndex)
-                    RankChange1(ArrIndex) = Inhibitive_Mode
+                    RankChange1(ArrIndex) = StatusRank
 
                     DMXArr(SubArr6(i) - 1) = DMXValue
 
-                ElseIf DMXValue >= Values2(ArrIndex) And RankChange1(ArrIndex) = Inhibitive_Mode Then
+                ElseIf DMXValue >= Values2(ArrIndex) And RankChange1(ArrIndex) = StatusRank Then
 
                     Values1(ArrIndex) = DMXValue
 
                     DMXArr(SubArr6(i) - 1) = DMXValue
 
-                ElseIf DMXValue >= Values2(ArrIndex) And RankChange2(ArrIndex) <> Inhibitive_Mode Then
+                ElseIf DMXValue >= Values2(ArrIndex) And RankChange2(ArrIndex) <> StatusRank Then
 
                     Values3(ArrIndex) = Values2(ArrIndex)
                     Values2(ArrIndex) = DMXValue
 
                     RankChange3(ArrIndex) = RankChange2(ArrIndex)
-                    RankChange2(ArrIndex) = Inhibitive_Mode
+                    RankChange2(ArrIndex) = StatusRank
 
-                ElseIf DMXValue >= Values3(ArrIndex) And RankChange2(ArrIndex) = Inhibitive_Mode Then
+                ElseIf DMXValue >= Values3(ArrIndex) And RankChange2(ArrIndex) = StatusRank Then
 
                     Values2(ArrIndex) = DMXValue
 
-                ElseIf DMXValue >= Values3(ArrIndex) And RankChange1(ArrIndex) = Inhibitive_Mode Then
+                ElseIf DMXValue >= Values3(ArrIndex) And RankChange1(ArrIndex) = StatusRank Then
 
                     Values1(ArrIndex) = Values2(ArrIndex)
                     Values2(ArrIndex) = DMXValue
 
 
                     RankChange1(ArrIndex) = RankChange2(ArrIndex)
-                    RankChange2(ArrIndex) = Inhibitive_Mode
+                    RankChange2(ArrIndex) = StatusRank
 
                     DMXArr(SubArr6(i) - 1) = Values1(ArrIndex)
 
-                ElseIf DMXValue <= Values3(ArrIndex) And RankChange2(ArrIndex) = Inhibitive_Mode Then
+                ElseIf DMXValue <= Values3(ArrIndex) And RankChange2(ArrIndex) = StatusRank Then
 
                     Values2(ArrIndex) = Values3(ArrIndex)
                     Values3(ArrIndex) = DMXValue
 
                     RankChange2(ArrIndex) = RankChange3(ArrIndex)
-                    RankChange3(ArrIndex) = Inhibitive_Mode
+                    RankChange3(ArrIndex) = StatusRank
                 Else
                     Values3(ArrIndex) = DMXValue
 
-                    RankChange3(ArrIndex) = Inhibitive_Mode
+                    RankChange3(ArrIndex) = StatusRank
                 End If
             Else
                 DMXArr(SubArr6(i) - 1) = Level * ChanPerc6(i)
@@ -241,7 +241,7 @@ Partial Public Class Main
     Private Sub Status7_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Status7.TextChanged
         Dim Level As Integer
         Dim i As Integer
-        Dim Inhibitive_Mode As Integer = 7
+        Dim StatusRank As Integer = 7
         Dim ArrIndex As Integer
         Dim DMXValue As Integer
         If Not Status7.Text = "FL" Then
@@ -253,7 +253,7 @@ Partial Public Class Main
             If ArrDoubleChannels.Contains(CInt(SubArr7(i))) Then
                 ArrIndex = ArrDoubleChannels.IndexOf(CInt(SubArr7(i)))
                 DMXValue = ChanPerc7(i) * Level
-                If DMXValue >= Values1(ArrIndex) And RankChange3(ArrIndex) = Inhibitive_Mode Then
+                If DMXValue >= Values1(ArrIndex) And RankChange3(ArrIndex) = StatusRank Then
 
                     Values3(ArrIndex) = Values2(ArrIndex)
                     Values2(ArrIndex) = Values1(ArrIndex)
@@ -261,11 +261,11 @@ Partial Public Class Main
 
                     RankChange3(ArrIndex) = RankChange2(ArrIndex)
                     RankChange2(ArrIndex) = RankChange1(ArrIndex)
-                    RankChange1(ArrIndex) = Inhibitive_Mode
+                    RankChange1(ArrIndex) = StatusRank
 
                     DMXArr(SubArr7(i) - 1) = DMXValue
 
-                ElseIf DMXValue <= Values3(ArrIndex) And RankChange1(ArrIndex) = Inhibitive_Mode Then
+                ElseIf DMXValue <= Values3(ArrIndex) And RankChange1(ArrIndex) = StatusRank Then
 
                     Values1(ArrIndex) = Values2(ArrIndex)
                     Values2(ArrIndex) = Values3(ArrIndex)
@@ -273,61 +273,61 @@ Partial Public Class Main
 
                     RankChange1(ArrIndex) = RankChange2(ArrIndex)
                     RankChange2(ArrIndex) = RankChange3(ArrIndex)
-                    RankChange3(ArrIndex) = Inhibitive_Mode
+                    RankChange3(ArrIndex) = StatusRank
 
                     DMXArr(SubArr7(i) - 1) = Values1(ArrIndex)
 
-                ElseIf DMXValue >= Values1(ArrIndex) And RankChange1(ArrIndex) <> Inhibitive_Mode Then
+                ElseIf DMXValue >= Values1(ArrIndex) And RankChange1(ArrIndex) <> StatusRank Then
 
-                    If RankChange2(ArrIndex) <> Inhibitive_Mode Then Values3(ArrIndex) = Values2(ArrIndex) : RankChange3(ArrIndex) = RankChange2(ArrIndex)
+                    If RankChange2(ArrIndex) <> StatusRank Then Values3(ArrIndex) = Values2(ArrIndex) : RankChange3(ArrIndex) = RankChange2(ArrIndex)
                     Values2(ArrIndex) = Values1(ArrIndex)
                     Values1(ArrIndex) = DMXValue
 
                     RankChange2(ArrIndex) = RankChange1(ArrIndex)
-                    RankChange1(ArrIndex) = Inhibitive_Mode
+                    RankChange1(ArrIndex) = StatusRank
 
                     DMXArr(SubArr7(i) - 1) = DMXValue
 
-                ElseIf DMXValue >= Values2(ArrIndex) And RankChange1(ArrIndex) = Inhibitive_Mode Then
+                ElseIf DMXValue >= Values2(ArrIndex) And RankChange1(ArrIndex) = StatusRank Then
 
                     Values1(ArrIndex) = DMXValue
 
                     DMXArr(SubArr7(i) - 1) = DMXValue
 
-                ElseIf DMXValue >= Values2(ArrIndex) And RankChange2(ArrIndex) <> Inhibitive_Mode Then
+                ElseIf DMXValue >= Values2(ArrIndex) And RankChange2(ArrIndex) <> StatusRank Then
 
                     Values3(ArrIndex) = Values2(ArrIndex)
                     Values2(ArrIndex) = DMXValue
 
                     RankChange3(ArrIndex) = RankChange2(ArrIndex)
-                    RankChange2(ArrIndex) = Inhibitive_Mode
+                    RankChange2(ArrIndex) = StatusRank
 
-                ElseIf DMXValue >= Values3(ArrIndex) And RankChange2(ArrIndex) = Inhibitive_Mode Then
+                ElseIf DMXValue >= Values3(ArrIndex) And RankChange2(ArrIndex) = StatusRank Then
 
                     Values2(ArrIndex) = DMXValue
 
-                ElseIf DMXValue >= Values3(ArrIndex) And RankChange1(ArrIndex) = Inhibitive_Mode Then
+                ElseIf DMXValue >= Values3(ArrIndex) And RankChange1(ArrIndex) = StatusRank Then
 
                     Values1(ArrIndex) = Values2(ArrIndex)
                     Values2(ArrIndex) = DMXValue
 
 
                     RankChange1(ArrIndex) = RankChange2(ArrIndex)
-                    RankChange2(ArrIndex) = Inhibitive_Mode
+                    RankChange2(ArrIndex) = StatusRank
 
                     DMXArr(SubArr7(i) - 1) = Values1(ArrIndex)
 
-                ElseIf DMXValue <= Values3(ArrIndex) And RankChange2(ArrIndex) = Inhibitive_Mode Then
+                ElseIf DMXValue <= Values3(ArrIndex) And RankChange2(ArrIndex) = StatusRank Then
 
                     Values2(ArrIndex) = Values3(ArrIndex)
                     Values3(ArrIndex) = DMXValue
 
                     RankChange2(ArrIndex) = RankChange3(ArrIndex)
-                    RankChange3(ArrIndex) = Inhibitive_Mode
+                    RankChange3(ArrIndex) = StatusRank
                 Else
                     Values3(ArrIndex) = DMXValue
 
-                    RankChange3(ArrIndex) = Inhibitive_Mode
+                    RankChange3(ArrIndex) = StatusRank
                 End If
             Else
                 DMXArr(SubArr7(i) - 1) = Level * ChanPerc7(i)
