@@ -151,31 +151,32 @@ Partial Public Class Main
         StatusWindow.Text = ""
     End Sub
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        a = a + 1
+        FadeStep = FadeStep + 1
         Dim CueFade(15) As String, x As Int32
-        ' a is incremented before this test, so the first tick is step 1 of i. If i is 0, the
-        ' first tick skips the fade and goes straight to the final fader positions.
-        If a <= i Then
+        ' FadeStep is incremented before this test, so the first tick is step 1 of FadeSteps. If
+        ' FadeSteps is 0, the first tick skips the fade and goes straight to the final fader
+        ' positions.
+        If FadeStep <= FadeSteps Then
             ' Linear fade from the start level to the target, the cue's level under the master:
-            ' level = start - (start - target) / i * a. For example, start 80, target 20, i = 30
-            ' and a = 15 gives 80 - 60 / 30 * 15 = 50. At a = i it lands exactly on the level the
-            ' faders are then moved to. Math.Round uses banker's rounding by default, so 2.5
-            ' becomes 2.
-            CueFade(0) = Math.Round(StatusVal(0) - ((StatusVal(0) - CueLoad(0) * mastervalue) / i * a), 0)
-            CueFade(1) = Math.Round(StatusVal(1) - ((StatusVal(1) - CueLoad(1) * mastervalue) / i * a), 0)
-            CueFade(2) = Math.Round(StatusVal(2) - ((StatusVal(2) - CueLoad(2) * mastervalue) / i * a), 0)
-            CueFade(3) = Math.Round(StatusVal(3) - ((StatusVal(3) - CueLoad(3) * mastervalue) / i * a), 0)
-            CueFade(4) = Math.Round(StatusVal(4) - ((StatusVal(4) - CueLoad(4) * mastervalue) / i * a), 0)
-            CueFade(5) = Math.Round(StatusVal(5) - ((StatusVal(5) - CueLoad(5) * mastervalue) / i * a), 0)
-            CueFade(6) = Math.Round(StatusVal(6) - ((StatusVal(6) - CueLoad(6) * mastervalue) / i * a), 0)
-            CueFade(7) = Math.Round(StatusVal(7) - ((StatusVal(7) - CueLoad(7) * mastervalue) / i * a), 0)
-            CueFade(8) = Math.Round(StatusVal(8) - ((StatusVal(8) - CueLoad(8) * mastervalue) / i * a), 0)
-            CueFade(9) = Math.Round(StatusVal(9) - ((StatusVal(9) - CueLoad(9) * mastervalue) / i * a), 0)
-            CueFade(10) = Math.Round(StatusVal(10) - ((StatusVal(10) - CueLoad(10) * mastervalue) / i * a), 0)
-            CueFade(11) = Math.Round(StatusVal(11) - ((StatusVal(11) - CueLoad(11) * mastervalue) / i * a), 0)
-            CueFade(12) = Math.Round(StatusVal(12) - ((StatusVal(12) - CueLoad(12) * mastervalue) / i * a), 0)
-            CueFade(13) = Math.Round(StatusVal(13) - ((StatusVal(13) - CueLoad(13) * mastervalue) / i * a), 0)
-            CueFade(14) = Math.Round(StatusVal(14) - ((StatusVal(14) - CueLoad(14) * mastervalue) / i * a), 0)
+            ' level = start - (start - target) / FadeSteps * FadeStep. For example, start 80, target
+            ' 20, FadeSteps = 30 and FadeStep = 15 gives 80 - 60 / 30 * 15 = 50. At FadeStep =
+            ' FadeSteps it lands exactly on the level the faders are then moved to. Math.Round uses
+            ' banker's rounding by default, so 2.5 becomes 2.
+            CueFade(0) = Math.Round(StatusVal(0) - ((StatusVal(0) - CueLoad(0) * mastervalue) / FadeSteps * FadeStep), 0)
+            CueFade(1) = Math.Round(StatusVal(1) - ((StatusVal(1) - CueLoad(1) * mastervalue) / FadeSteps * FadeStep), 0)
+            CueFade(2) = Math.Round(StatusVal(2) - ((StatusVal(2) - CueLoad(2) * mastervalue) / FadeSteps * FadeStep), 0)
+            CueFade(3) = Math.Round(StatusVal(3) - ((StatusVal(3) - CueLoad(3) * mastervalue) / FadeSteps * FadeStep), 0)
+            CueFade(4) = Math.Round(StatusVal(4) - ((StatusVal(4) - CueLoad(4) * mastervalue) / FadeSteps * FadeStep), 0)
+            CueFade(5) = Math.Round(StatusVal(5) - ((StatusVal(5) - CueLoad(5) * mastervalue) / FadeSteps * FadeStep), 0)
+            CueFade(6) = Math.Round(StatusVal(6) - ((StatusVal(6) - CueLoad(6) * mastervalue) / FadeSteps * FadeStep), 0)
+            CueFade(7) = Math.Round(StatusVal(7) - ((StatusVal(7) - CueLoad(7) * mastervalue) / FadeSteps * FadeStep), 0)
+            CueFade(8) = Math.Round(StatusVal(8) - ((StatusVal(8) - CueLoad(8) * mastervalue) / FadeSteps * FadeStep), 0)
+            CueFade(9) = Math.Round(StatusVal(9) - ((StatusVal(9) - CueLoad(9) * mastervalue) / FadeSteps * FadeStep), 0)
+            CueFade(10) = Math.Round(StatusVal(10) - ((StatusVal(10) - CueLoad(10) * mastervalue) / FadeSteps * FadeStep), 0)
+            CueFade(11) = Math.Round(StatusVal(11) - ((StatusVal(11) - CueLoad(11) * mastervalue) / FadeSteps * FadeStep), 0)
+            CueFade(12) = Math.Round(StatusVal(12) - ((StatusVal(12) - CueLoad(12) * mastervalue) / FadeSteps * FadeStep), 0)
+            CueFade(13) = Math.Round(StatusVal(13) - ((StatusVal(13) - CueLoad(13) * mastervalue) / FadeSteps * FadeStep), 0)
+            CueFade(14) = Math.Round(StatusVal(14) - ((StatusVal(14) - CueLoad(14) * mastervalue) / FadeSteps * FadeStep), 0)
             ' The label format is two digits, so 5 shows as "05" and 0 as "00". 100 shows as "FL".
             For x = 0 To 14
                 If CueFade(x) < 10 Then
@@ -264,8 +265,8 @@ Partial Public Class Main
 
         Else
             Timer1.Enabled = False
-            a = 0
-            i = 0
+            FadeStep = 0
+            FadeSteps = 0
             ' Fader position is 635 minus the level's share of 226 units of travel. Level 0 gives
             ' 635, 50 gives 522 and 100 gives 409. The faders are moved only here, once the fade
             ' has finished.

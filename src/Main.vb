@@ -45,8 +45,8 @@ Partial Public Class Main
     Private KeyEntered As String = ""
     Private YLoc As Integer
     Private mastervalue As Double
-    Private i As Integer
-    Private a As Integer
+    Private FadeSteps As Integer
+    Private FadeStep As Integer
     Private b As Integer
     Private c As Integer
     ''' <summary>

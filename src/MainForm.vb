@@ -54,14 +54,14 @@ Partial Public Class Main
         If Status15.Text = "FL" Then StatusVal(14) = 100 Else StatusVal(14) = Int(Status15.Text)
         ' The stored time is shown with its last digit after a decimal point, e.g. 35 shows as 3.5
         ' and 5 shows as 0.5.
-        i = INIAccess.INIRead(App_Path() + "CueList.cue", CueNumber, "Time")
-        If i.ToString.Length > 1 Then
-            StatusTime.Text = i.ToString.Insert(i.ToString.Length - 1, ".")
+        FadeSteps = INIAccess.INIRead(App_Path() + "CueList.cue", CueNumber, "Time")
+        If FadeSteps.ToString.Length > 1 Then
+            StatusTime.Text = FadeSteps.ToString.Insert(FadeSteps.ToString.Length - 1, ".")
         Else
-            StatusTime.Text = CStr(0) + i.ToString.Insert(i.ToString.Length - 1, ".")
+            StatusTime.Text = CStr(0) + FadeSteps.ToString.Insert(FadeSteps.ToString.Length - 1, ".")
         End If
-        ' Resets the shared counters a, b and c before Timer1 starts.
-        a = 0 : b = 0 : c = 0
+        ' Resets the shared counters FadeStep, b and c before Timer1 starts.
+        FadeStep = 0 : b = 0 : c = 0
         StatusWindow.Text = ""
         Timer1.Enabled = True
         CurCue = CueNumber
