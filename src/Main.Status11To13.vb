@@ -80,9 +80,8 @@ Partial Public Class Main
                 DMXArr(SubArr11(SubI) - 1) = Brightness * ChanPerc11(SubI)
             End If
         Next
-        Dim DmxAddr As Integer = 0
         ' Sends the full array, including channels this submaster does not use.
-        OpenDmx.Set_DMX(DmxAddr, DMXArr)
+        OpenDmx.Set_DMX(0, DMXArr)
     End Sub
 
     ''' <summary>
@@ -154,8 +153,7 @@ Partial Public Class Main
                 DMXArr(SubArr12(SubI) - 1) = Brightness * ChanPerc12(SubI)
             End If
         Next
-        Dim DmxAddr As Integer = 0
-        OpenDmx.Set_DMX(DmxAddr, DMXArr)
+        OpenDmx.Set_DMX(0, DMXArr)
     End Sub
 
     ''' <summary>
@@ -227,8 +225,7 @@ Partial Public Class Main
                 DMXArr(SubArr13(SubI) - 1) = Brightness * ChanPerc13(SubI)
             End If
         Next
-        Dim DmxAddr As Integer = 0
-        OpenDmx.Set_DMX(DmxAddr, DMXArr)
+        OpenDmx.Set_DMX(0, DMXArr)
     End Sub
 
 End Class

@@ -125,10 +125,9 @@ Partial Public Class Main
 
         Next
         '/DMX
-        Dim portnum As Integer = 0
         ' The whole frame goes out on port 0, so channels of the other submasters are resent with
         ' their last values.
-        Call OpenDmx.Set_DMX(portnum, DMXArr)
+        Call OpenDmx.Set_DMX(0, DMXArr)
     End Sub
 
     ''' <summary>
@@ -231,8 +230,7 @@ Partial Public Class Main
 
         Next
         '/DMX
-        Dim portnum As Integer = 0
-        Call OpenDmx.Set_DMX(portnum, DMXArr)
+        Call OpenDmx.Set_DMX(0, DMXArr)
     End Sub
 
     ''' <summary>
@@ -336,8 +334,7 @@ Partial Public Class Main
         Next
         '/DMX
 
-        Dim portnum As Integer = 0
-        Call OpenDmx.Set_DMX(portnum, DMXArr)
+        Call OpenDmx.Set_DMX(0, DMXArr)
     End Sub
 
 End Class

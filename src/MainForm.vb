@@ -249,10 +249,9 @@ Partial Public Class Main
         Next
 
         ' Device index 0 is the interface the buffer goes to.
-        Dim DevNum As Integer = 0                                   'TX buffer
         ' The whole buffer is sent on every change of this label, not only the channels touched
         ' here.
-        OpenDmx.Set_DMX(DevNum, DMXArr)
+        OpenDmx.Set_DMX(0, DMXArr)
 
     End Sub
 

@@ -3,9 +3,6 @@ Imports LightingConsole.INIAccess
 Partial Public Class Patch
     Inherits System.Windows.Forms.Form
 
-    Private d As Integer
-
-
     ''' <summary>
     ''' Parses the entry into CurrentDouble, then patches those channels to the selected submaster
     ''' at the trackbar level. It also updates double tracking, resizes Main's value lists and

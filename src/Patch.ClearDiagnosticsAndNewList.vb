@@ -9,9 +9,8 @@ Partial Public Class Patch
         'Clear ALL Patch Assignments
         '---------------------------
         Dim a As Integer
-        Dim b As Integer
-        ' 6 is the Yes result. No and Cancel both leave everything unchanged.
-        If MsgBox("Are you sure you want to clear all patch assignments?", MsgBoxStyle.YesNoCancel) = 6 Then
+        ' No and Cancel both leave everything unchanged.
+        If MsgBox("Are you sure you want to clear all patch assignments?", MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
             'continue
         Else
             Exit Sub
@@ -122,7 +121,7 @@ Partial Public Class Patch
         'Go back to a 1 to 1 DMX Addressing
         '---------------------------------
         Dim i As Integer
-        If MsgBox("Are you sure you want to reset all patch assignments to a 1 to 1 patch?", MsgBoxStyle.YesNoCancel) = 6 Then
+        If MsgBox("Are you sure you want to reset all patch assignments to a 1 to 1 patch?", MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
             'continue
         Else
             Exit Sub

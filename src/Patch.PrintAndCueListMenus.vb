@@ -33,7 +33,7 @@ Partial Public Class Patch
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         'this uses strPrint & FCharsPrinted in which to print'
         Dim Font As New Font("Verdana", FontSize)
-        Dim FirstChar, LastChar, CharsFit, LSize As Integer
+        Dim CharsFit, LSize As Integer
         With PrintDocument1.DefaultPageSettings
             ' PaperSize is always given in portrait orientation, so the printable height and width
             ' come from the margins subtracted from it.

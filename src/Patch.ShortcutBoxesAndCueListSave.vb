@@ -214,8 +214,8 @@ Partial Public Class Patch
     End Sub
 
     Private Sub btnClearBackup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearBackup.Click
-        ' Style 3 shows Yes, No and Cancel, and only Yes deletes anything.
-        If MsgBox("Are you sure you want to delete all of the automatically saved backup cue lists?", 3) = vbYes Then
+        ' Only Yes deletes anything.
+        If MsgBox("Are you sure you want to delete all of the automatically saved backup cue lists?", MsgBoxStyle.YesNoCancel) = vbYes Then
             My.Computer.FileSystem.DeleteDirectory(App_Path() & "Backup\", Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
             ' The folder is created again, empty, so the Backup folder still exists after
             ' clearing.
@@ -232,7 +232,6 @@ Partial Public Class Patch
         Dim Data As String
         Dim TempPath As String
         Dim Nextcue As Integer
-        Dim CueTime As String
         Dim CueName As String
         Dim FilePathSave As String
 
@@ -244,8 +243,7 @@ Partial Public Class Patch
             Exit Sub
         End If
 
-        ' Style 4 shows Yes and No only.
-        If MsgBox("Are you sure you want to overwrite the previously saved cues ?", 4) = vbNo Then Return
+        If MsgBox("Are you sure you want to overwrite the previously saved cues ?", MsgBoxStyle.YesNo) = vbNo Then Return
 
         ' The backup name comes from the current date and time. Slashes become dashes and colons
         ' become dots, because neither character is allowed in a Windows file name.
