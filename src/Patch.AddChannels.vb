@@ -4,14 +4,14 @@ Partial Public Class Patch
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Parses the entry into CurrentDouble, then patches those channels to the selected submaster
+    ''' Parses the entry into ChannelsToAdd, then patches those channels to the selected submaster
     ''' at the trackbar level. It also updates double tracking, resizes Main's value lists and
-    ''' rewrites the settings file. CurrentDouble is local, so any Exit Sub on bad input leaves
+    ''' rewrites the settings file. ChannelsToAdd is local, so any Exit Sub on bad input leaves
     ''' every submaster and tracking list unchanged.
     ''' </summary>
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         Dim I As Integer
-        Dim CurrentDouble = New ArrayList()
+        Dim ChannelsToAdd = New ArrayList()
 
         TopMost = False
         If txtChannel.Text <> "" Then
@@ -45,7 +45,7 @@ Partial Public Class Patch
                         ' nothing.
                         For J = ChanRange1 To ChanRange2
                             If J <> 0 And J < 513 Then
-                                CurrentDouble.Add(J)
+                                ChannelsToAdd.Add(J)
                             End If
                         Next
                     Else
@@ -57,7 +57,7 @@ Partial Public Class Patch
                         ' The bound check happens before the Integer conversion, so an item
                         ' outside 1 to 512 is skipped rather than rejecting the entry.
                         If CType(newChans(I), Double) <> 0 And CType(newChans(I), Double) < 513 Then
-                            CurrentDouble.Add(CType(newChans(I), Integer))
+                            ChannelsToAdd.Add(CType(newChans(I), Integer))
                         End If
                     End If
                 Next
@@ -79,7 +79,7 @@ Partial Public Class Patch
                     Dim ChanRange2 As Integer = CType(newRange(newRange.GetUpperBound(0)), Integer)
                     For J = ChanRange1 To ChanRange2
                         If J <> 0 And J < 513 Then
-                            CurrentDouble.Add(J)
+                            ChannelsToAdd.Add(J)
                         End If
                     Next
                     HasRange = True
@@ -98,7 +98,7 @@ Partial Public Class Patch
                     Next
                     For J = 0 To newChans.GetUpperBound(0)
                         If CType(newChans(J), Double) <> 0 And CType(newChans(J), Double) < 513 Then
-                            CurrentDouble.Add(CType(newChans(J), Integer))
+                            ChannelsToAdd.Add(CType(newChans(J), Integer))
                         End If
                     Next
                     HasRange = True
@@ -110,7 +110,7 @@ Partial Public Class Patch
                         ' A number outside 1 to 512 is ignored without a message, and the box is
                         ' still cleared below.
                         If CType(newChan, Double) <> 0 And CType(newChan, Double) < 513 Then
-                            CurrentDouble.Add(CType(newChan, Integer))
+                            ChannelsToAdd.Add(CType(newChan, Integer))
                             txtChannel.Text = ""
                         End If
                     Else
@@ -122,15 +122,15 @@ Partial Public Class Patch
         txtChannel.Text = ""
         ' Empty input, and entries with no channel in 1 to 512, end here, so nothing is patched or
         ' saved.
-        If CurrentDouble.Count = 0 Then Exit Sub
-        For I = 0 To CurrentDouble.Count - 1
+        If ChannelsToAdd.Count = 0 Then Exit Sub
+        For I = 0 To ChannelsToAdd.Count - 1
             ' SelectedItem is compared by its text. If no submaster item matches, nothing is
             ' patched, but the channels still pass through the double tracking below.
             If lstSubmasters.SelectedItem = "Submaster 1" Then
                 ' A new channel is appended to SubArr1 and SubPerc1 together. A known channel only
                 ' has its level replaced at its existing index, which keeps the two lists aligned.
-                If Not SubArr1.Contains(CurrentDouble(I)) Then
-                    SubArr1.Add(CurrentDouble(I))
+                If Not SubArr1.Contains(ChannelsToAdd(I)) Then
+                    SubArr1.Add(ChannelsToAdd(I))
                     If trkValue.Value <> 0 Then
                         ' VB's / operator is floating division, so a trackbar value of 75 is
                         ' stored as 0.75.
@@ -140,14 +140,14 @@ Partial Public Class Patch
                     End If
                 Else
                     If trkValue.Value <> 0 Then
-                        SubPerc1(SubArr1.IndexOf(CurrentDouble(I))) = trkValue.Value / 100
+                        SubPerc1(SubArr1.IndexOf(ChannelsToAdd(I))) = trkValue.Value / 100
                     Else
-                        SubPerc1(SubArr1.IndexOf(CurrentDouble(I))) = 0
+                        SubPerc1(SubArr1.IndexOf(ChannelsToAdd(I))) = 0
                     End If
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 2" Then
-                If Not SubArr2.Contains(CurrentDouble(I)) Then
-                    SubArr2.Add(CurrentDouble(I))
+                If Not SubArr2.Contains(ChannelsToAdd(I)) Then
+                    SubArr2.Add(ChannelsToAdd(I))
                     If trkValue.Value <> 0 Then
                         SubPerc2.Add(trkValue.Value / 100)
                     Else
@@ -155,14 +155,14 @@ Partial Public Class Patch
                     End If
                 Else
                     If trkValue.Value <> 0 Then
-                        SubPerc2(SubArr2.IndexOf(CurrentDouble(I))) = trkValue.Value / 100
+                        SubPerc2(SubArr2.IndexOf(ChannelsToAdd(I))) = trkValue.Value / 100
                     Else
-                        SubPerc2(SubArr2.IndexOf(CurrentDouble(I))) = 0
+                        SubPerc2(SubArr2.IndexOf(ChannelsToAdd(I))) = 0
                     End If
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 3" Then
-                If Not SubArr3.Contains(CurrentDouble(I)) Then
-                    SubArr3.Add(CurrentDouble(I))
+                If Not SubArr3.Contains(ChannelsToAdd(I)) Then
+                    SubArr3.Add(ChannelsToAdd(I))
                     If trkValue.Value <> 0 Then
                         SubPerc3.Add(trkValue.Value / 100)
                     Else
@@ -170,14 +170,14 @@ Partial Public Class Patch
                     End If
                 Else
                     If trkValue.Value <> 0 Then
-                        SubPerc3(SubArr3.IndexOf(CurrentDouble(I))) = trkValue.Value / 100
+                        SubPerc3(SubArr3.IndexOf(ChannelsToAdd(I))) = trkValue.Value / 100
                     Else
-                        SubPerc3(SubArr3.IndexOf(CurrentDouble(I))) = 0
+                        SubPerc3(SubArr3.IndexOf(ChannelsToAdd(I))) = 0
                     End If
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 4" Then
-                If Not SubArr4.Contains(CurrentDouble(I)) Then
-                    SubArr4.Add(CurrentDouble(I))
+                If Not SubArr4.Contains(ChannelsToAdd(I)) Then
+                    SubArr4.Add(ChannelsToAdd(I))
                     If trkValue.Value <> 0 Then
                         SubPerc4.Add(trkValue.Value / 100)
                     Else
@@ -185,14 +185,14 @@ Partial Public Class Patch
                     End If
                 Else
                     If trkValue.Value <> 0 Then
-                        SubPerc4(SubArr4.IndexOf(CurrentDouble(I))) = trkValue.Value / 100
+                        SubPerc4(SubArr4.IndexOf(ChannelsToAdd(I))) = trkValue.Value / 100
                     Else
-                        SubPerc4(SubArr4.IndexOf(CurrentDouble(I))) = 0
+                        SubPerc4(SubArr4.IndexOf(ChannelsToAdd(I))) = 0
                     End If
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 5" Then
-                If Not SubArr5.Contains(CurrentDouble(I)) Then
-                    SubArr5.Add(CurrentDouble(I))
+                If Not SubArr5.Contains(ChannelsToAdd(I)) Then
+                    SubArr5.Add(ChannelsToAdd(I))
                     If trkValue.Value <> 0 Then
                         SubPerc5.Add(trkValue.Value / 100)
                     Else
@@ -200,14 +200,14 @@ Partial Public Class Patch
                     End If
                 Else
                     If trkValue.Value <> 0 Then
-                        SubPerc5(SubArr5.IndexOf(CurrentDouble(I))) = trkValue.Value / 100
+                        SubPerc5(SubArr5.IndexOf(ChannelsToAdd(I))) = trkValue.Value / 100
                     Else
-                        SubPerc5(SubArr5.IndexOf(CurrentDouble(I))) = 0
+                        SubPerc5(SubArr5.IndexOf(ChannelsToAdd(I))) = 0
                     End If
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 6" Then
-                If Not SubArr6.Contains(CurrentDouble(I)) Then
-                    SubArr6.Add(CurrentDouble(I))
+                If Not SubArr6.Contains(ChannelsToAdd(I)) Then
+                    SubArr6.Add(ChannelsToAdd(I))
                     If trkValue.Value <> 0 Then
                         SubPerc6.Add(trkValue.Value / 100)
                     Else
@@ -215,14 +215,14 @@ Partial Public Class Patch
                     End If
                 Else
                     If trkValue.Value <> 0 Then
-                        SubPerc6(SubArr6.IndexOf(CurrentDouble(I))) = trkValue.Value / 100
+                        SubPerc6(SubArr6.IndexOf(ChannelsToAdd(I))) = trkValue.Value / 100
                     Else
-                        SubPerc6(SubArr6.IndexOf(CurrentDouble(I))) = 0
+                        SubPerc6(SubArr6.IndexOf(ChannelsToAdd(I))) = 0
                     End If
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 7" Then
-                If Not SubArr7.Contains(CurrentDouble(I)) Then
-                    SubArr7.Add(CurrentDouble(I))
+                If Not SubArr7.Contains(ChannelsToAdd(I)) Then
+                    SubArr7.Add(ChannelsToAdd(I))
                     If trkValue.Value <> 0 Then
                         SubPerc7.Add(trkValue.Value / 100)
                     Else
@@ -230,14 +230,14 @@ Partial Public Class Patch
                     End If
                 Else
                     If trkValue.Value <> 0 Then
-                        SubPerc7(SubArr7.IndexOf(CurrentDouble(I))) = trkValue.Value / 100
+                        SubPerc7(SubArr7.IndexOf(ChannelsToAdd(I))) = trkValue.Value / 100
                     Else
-                        SubPerc7(SubArr7.IndexOf(CurrentDouble(I))) = 0
+                        SubPerc7(SubArr7.IndexOf(ChannelsToAdd(I))) = 0
                     End If
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 8" Then
-                If Not SubArr8.Contains(CurrentDouble(I)) Then
-                    SubArr8.Add(CurrentDouble(I))
+                If Not SubArr8.Contains(ChannelsToAdd(I)) Then
+                    SubArr8.Add(ChannelsToAdd(I))
                     If trkValue.Value <> 0 Then
                         SubPerc8.Add(trkValue.Value / 100)
                     Else
@@ -245,14 +245,14 @@ Partial Public Class Patch
                     End If
                 Else
                     If trkValue.Value <> 0 Then
-                        SubPerc8(SubArr8.IndexOf(CurrentDouble(I))) = trkValue.Value / 100
+                        SubPerc8(SubArr8.IndexOf(ChannelsToAdd(I))) = trkValue.Value / 100
                     Else
-                        SubPerc8(SubArr8.IndexOf(CurrentDouble(I))) = 0
+                        SubPerc8(SubArr8.IndexOf(ChannelsToAdd(I))) = 0
                     End If
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 9" Then
-                If Not SubArr9.Contains(CurrentDouble(I)) Then
-                    SubArr9.Add(CurrentDouble(I))
+                If Not SubArr9.Contains(ChannelsToAdd(I)) Then
+                    SubArr9.Add(ChannelsToAdd(I))
                     If trkValue.Value <> 0 Then
                         SubPerc9.Add(trkValue.Value / 100)
                     Else
@@ -260,14 +260,14 @@ Partial Public Class Patch
                     End If
                 Else
                     If trkValue.Value <> 0 Then
-                        SubPerc9(SubArr9.IndexOf(CurrentDouble(I))) = trkValue.Value / 100
+                        SubPerc9(SubArr9.IndexOf(ChannelsToAdd(I))) = trkValue.Value / 100
                     Else
-                        SubPerc9(SubArr9.IndexOf(CurrentDouble(I))) = 0
+                        SubPerc9(SubArr9.IndexOf(ChannelsToAdd(I))) = 0
                     End If
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 10" Then
-                If Not SubArr10.Contains(CurrentDouble(I)) Then
-                    SubArr10.Add(CurrentDouble(I))
+                If Not SubArr10.Contains(ChannelsToAdd(I)) Then
+                    SubArr10.Add(ChannelsToAdd(I))
                     If trkValue.Value <> 0 Then
                         SubPerc10.Add(trkValue.Value / 100)
                     Else
@@ -275,14 +275,14 @@ Partial Public Class Patch
                     End If
                 Else
                     If trkValue.Value <> 0 Then
-                        SubPerc10(SubArr10.IndexOf(CurrentDouble(I))) = trkValue.Value / 100
+                        SubPerc10(SubArr10.IndexOf(ChannelsToAdd(I))) = trkValue.Value / 100
                     Else
-                        SubPerc10(SubArr10.IndexOf(CurrentDouble(I))) = 0
+                        SubPerc10(SubArr10.IndexOf(ChannelsToAdd(I))) = 0
                     End If
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 11" Then
-                If Not SubArr11.Contains(CurrentDouble(I)) Then
-                    SubArr11.Add(CurrentDouble(I))
+                If Not SubArr11.Contains(ChannelsToAdd(I)) Then
+                    SubArr11.Add(ChannelsToAdd(I))
                     If trkValue.Value <> 0 Then
                         SubPerc11.Add(trkValue.Value / 100)
                     Else
@@ -290,14 +290,14 @@ Partial Public Class Patch
                     End If
                 Else
                     If trkValue.Value <> 0 Then
-                        SubPerc11(SubArr11.IndexOf(CurrentDouble(I))) = trkValue.Value / 100
+                        SubPerc11(SubArr11.IndexOf(ChannelsToAdd(I))) = trkValue.Value / 100
                     Else
-                        SubPerc11(SubArr11.IndexOf(CurrentDouble(I))) = 0
+                        SubPerc11(SubArr11.IndexOf(ChannelsToAdd(I))) = 0
                     End If
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 12" Then
-                If Not SubArr12.Contains(CurrentDouble(I)) Then
-                    SubArr12.Add(CurrentDouble(I))
+                If Not SubArr12.Contains(ChannelsToAdd(I)) Then
+                    SubArr12.Add(ChannelsToAdd(I))
                     If trkValue.Value <> 0 Then
                         SubPerc12.Add(trkValue.Value / 100)
                     Else
@@ -305,14 +305,14 @@ Partial Public Class Patch
                     End If
                 Else
                     If trkValue.Value <> 0 Then
-                        SubPerc12(SubArr12.IndexOf(CurrentDouble(I))) = trkValue.Value / 100
+                        SubPerc12(SubArr12.IndexOf(ChannelsToAdd(I))) = trkValue.Value / 100
                     Else
-                        SubPerc12(SubArr12.IndexOf(CurrentDouble(I))) = 0
+                        SubPerc12(SubArr12.IndexOf(ChannelsToAdd(I))) = 0
                     End If
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 13" Then
-                If Not SubArr13.Contains(CurrentDouble(I)) Then
-                    SubArr13.Add(CurrentDouble(I))
+                If Not SubArr13.Contains(ChannelsToAdd(I)) Then
+                    SubArr13.Add(ChannelsToAdd(I))
                     If trkValue.Value <> 0 Then
                         SubPerc13.Add(trkValue.Value / 100)
                     Else
@@ -320,14 +320,14 @@ Partial Public Class Patch
                     End If
                 Else
                     If trkValue.Value <> 0 Then
-                        SubPerc13(SubArr13.IndexOf(CurrentDouble(I))) = trkValue.Value / 100
+                        SubPerc13(SubArr13.IndexOf(ChannelsToAdd(I))) = trkValue.Value / 100
                     Else
-                        SubPerc13(SubArr13.IndexOf(CurrentDouble(I))) = 0
+                        SubPerc13(SubArr13.IndexOf(ChannelsToAdd(I))) = 0
                     End If
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 14" Then
-                If Not SubArr14.Contains(CurrentDouble(I)) Then
-                    SubArr14.Add(CurrentDouble(I))
+                If Not SubArr14.Contains(ChannelsToAdd(I)) Then
+                    SubArr14.Add(ChannelsToAdd(I))
                     If trkValue.Value <> 0 Then
                         SubPerc14.Add(trkValue.Value / 100)
                     Else
@@ -335,14 +335,14 @@ Partial Public Class Patch
                     End If
                 Else
                     If trkValue.Value <> 0 Then
-                        SubPerc14(SubArr14.IndexOf(CurrentDouble(I))) = trkValue.Value / 100
+                        SubPerc14(SubArr14.IndexOf(ChannelsToAdd(I))) = trkValue.Value / 100
                     Else
-                        SubPerc14(SubArr14.IndexOf(CurrentDouble(I))) = 0
+                        SubPerc14(SubArr14.IndexOf(ChannelsToAdd(I))) = 0
                     End If
                 End If
             ElseIf lstSubmasters.SelectedItem = "Submaster 15" Then
-                If Not SubArr15.Contains(CurrentDouble(I)) Then
-                    SubArr15.Add(CurrentDouble(I))
+                If Not SubArr15.Contains(ChannelsToAdd(I)) Then
+                    SubArr15.Add(ChannelsToAdd(I))
                     If trkValue.Value <> 0 Then
                         SubPerc15.Add(trkValue.Value / 100)
                     Else
@@ -350,9 +350,9 @@ Partial Public Class Patch
                     End If
                 Else
                     If trkValue.Value <> 0 Then
-                        SubPerc15(SubArr15.IndexOf(CurrentDouble(I))) = trkValue.Value / 100
+                        SubPerc15(SubArr15.IndexOf(ChannelsToAdd(I))) = trkValue.Value / 100
                     Else
-                        SubPerc15(SubArr15.IndexOf(CurrentDouble(I))) = 0
+                        SubPerc15(SubArr15.IndexOf(ChannelsToAdd(I))) = 0
                     End If
                 End If
             End If
@@ -360,13 +360,13 @@ Partial Public Class Patch
             ' submaster, so re-adding a channel counts it as a double. The first sighting goes to
             ' DoubleCheck only. The second creates a DoubleList entry with a count of 1, and each
             ' later one adds 1.
-            If DoubleCheck.Contains(CurrentDouble(I)) And Not DoubleList.Contains(CurrentDouble(I)) Then
-                DoubleList.Add(CurrentDouble(I))
+            If DoubleCheck.Contains(ChannelsToAdd(I)) And Not DoubleList.Contains(ChannelsToAdd(I)) Then
+                DoubleList.Add(ChannelsToAdd(I))
                 DoubleCount.Add(1)
-            ElseIf DoubleCheck.Contains(CurrentDouble(I)) And DoubleList.Contains(CurrentDouble(I)) Then
-                DoubleCount(DoubleList.IndexOf(CurrentDouble(I))) += 1
-            ElseIf Not DoubleCheck.Contains(CurrentDouble(I)) Then
-                DoubleCheck.Add(CurrentDouble(I))
+            ElseIf DoubleCheck.Contains(ChannelsToAdd(I)) And DoubleList.Contains(ChannelsToAdd(I)) Then
+                DoubleCount(DoubleList.IndexOf(ChannelsToAdd(I))) += 1
+            ElseIf Not DoubleCheck.Contains(ChannelsToAdd(I)) Then
+                DoubleCheck.Add(ChannelsToAdd(I))
             End If
         Next
         Main.ArrDoubleChannels = DoubleList
@@ -410,10 +410,10 @@ Partial Public Class Patch
         ' Only digits, dash, comma and backspace (character code 8) get through. Any other key is
         ' replaced with ChrW(0), which the text box ignores. Pasted text does not raise KeyPress,
         ' so btnAdd_Click still has to validate the entry itself.
-        If CType(e.KeyChar, String) = "0" Or CType(e.KeyChar, String) = "1" Or CType(e.KeyChar, String) = "2" Or _
-                    CType(e.KeyChar, String) = "3" Or CType(e.KeyChar, String) = "4" Or CType(e.KeyChar, String) = "5" Or _
-                    CType(e.KeyChar, String) = "6" Or CType(e.KeyChar, String) = "7" Or CType(e.KeyChar, String) = "8" Or _
-                    CType(e.KeyChar, String) = "9" Or CType(e.KeyChar, String) = "-" Or CType(e.KeyChar, String) = "," Or _
+        If e.KeyChar = "0" Or e.KeyChar = "1" Or e.KeyChar = "2" Or _
+                    e.KeyChar = "3" Or e.KeyChar = "4" Or e.KeyChar = "5" Or _
+                    e.KeyChar = "6" Or e.KeyChar = "7" Or e.KeyChar = "8" Or _
+                    e.KeyChar = "9" Or e.KeyChar = "-" Or e.KeyChar = "," Or _
                     Asc(e.KeyChar) = 8 Then
 
         Else

@@ -9,7 +9,7 @@ Partial Public Class Patch
     ''' shared-channel tables and sizes Main's per-channel lists to match. Last it loads the print
     ''' and startup settings and lists the stored cues from CueList.cue.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Patch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' This throws if lstSubmasters has no items when the form loads.
         lstSubmasters.SelectedIndex = 0
         Dim n As Integer
