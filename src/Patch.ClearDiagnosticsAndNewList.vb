@@ -279,9 +279,8 @@ Partial Public Class Patch
     End Sub
 
     Private Sub ListBox2_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ListBox2.DragDrop
-        Dim MemberTest As Point
-        Dim ByteArray As String = "hello"    'just a dummy string to use .GetType function
-        Dim str As String = e.Data.GetData(ByteArray.GetType())
+        Dim DropPoint As Point
+        Dim str As String = e.Data.GetData(GetType(String))
         If ListBox2.Items.Count > 0 Then
             Dim lastmember As String = ListBox2.Items(ListBox2.Items.Count - 1).Substring(0, 3) 'This is used to look at the cue number in the last entry in the drag and drop list
             ' New cues are capped at 999 because numbers are parsed from exactly three characters;
@@ -294,9 +293,9 @@ Partial Public Class Patch
             End If
         End If
         If bDrag Then
-            MemberTest = ListBox2.PointToClient(Cursor.Position)
+            DropPoint = ListBox2.PointToClient(Cursor.Position)
             ' IndexFromPoint gives -1 when the drop is below the last row, which means append.
-            intIndex = ListBox2.IndexFromPoint(MemberTest)
+            intIndex = ListBox2.IndexFromPoint(DropPoint)
             If intIndex = -1 Then
                 intIndex = ListBox2.Items.Count
                 If bRearrange Then
@@ -436,18 +435,18 @@ Partial Public Class Patch
 
         ' CStr(Date.Now) follows the current culture. Only "/" and ":" are replaced, because
         ' Windows file names cannot contain them.
-        Dim bx As String = CStr(Date.Now)
-        bx = bx.Replace("/", "-")
-        bx = bx.Replace(":", ".")
+        Dim BackupPath As String = CStr(Date.Now)
+        BackupPath = BackupPath.Replace("/", "-")
+        BackupPath = BackupPath.Replace(":", ".")
         ' Two saves within the same second give the same name. CopyFile does not overwrite by
         ' default, so the second save throws.
-        bx = App_Path() & "Backup\" & bx & ".cue"
+        BackupPath = App_Path() & "Backup\" & BackupPath & ".cue"
         temp2 = (App_Path() & "Temp.ini")
 
         ' The backup is taken before any cue is written, and every read below comes from the
         ' backup, so a cue overwritten early in the loop is still read with its old contents if it
         ' is also a source later on.
-        My.Computer.FileSystem.CopyFile((App_Path() & "CueList.cue"), bx)
+        My.Computer.FileSystem.CopyFile((App_Path() & "CueList.cue"), BackupPath)
 
         For ind = 0 To ListBox3.Items.Count - 1 'scroll through all cues being moved
             ' ListBox3 keeps each entry's original cue number and ListBox2 holds its new number at
@@ -459,11 +458,11 @@ Partial Public Class Patch
 
             ' Fifteen channels, Ch1 to Ch15, one per sub.
             For i = 0 To 14
-                value1 = INIRead(bx, ind2, "Ch" & i + 1)
+                value1 = INIRead(BackupPath, ind2, "Ch" & i + 1)
                 INIWrite((App_Path() & "CueList.cue"), j, "Ch" & i + 1, value1)
             Next
 
-            f = INIRead(bx, ind2, "Time")
+            f = INIRead(BackupPath, ind2, "Time")
             text2 = text3
             INIWrite((App_Path() & "CueList.cue"), j, "Time", f)
             INIWrite((App_Path() & "CueList.cue"), j, "Name", text2)

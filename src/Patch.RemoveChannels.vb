@@ -9,14 +9,14 @@ Partial Public Class Patch
         Dim I As Integer 'We first create two integers which will be used for loops and two string arrays which will accept out outputs.
         Dim K As Integer 'The integers will be used to split the output strings
         Dim Delete As Boolean 'Create a new boolean
-        Dim TextOutput As String = txtChannel.Text 'We take the entry and set it to the full entry string.
+        Dim Entry As String = txtChannel.Text 'We take the entry and set it to the full entry string.
         Dim InternalSplit1() As String 'We create two arrays, one will take out the initial hyphen and social splits, the other, internal, will take string from external and split by hypens to create the final figure.
         Dim ExternalSplit() As String
-        If TextOutput <> "" Then
+        If Entry <> "" Then
             ' We check if there is text in the textbox to see whether there is text
-            If InStr(TextOutput, "-") <> 0 AndAlso InStr(TextOutput, ",") <> 0 Then
+            If InStr(Entry, "-") <> 0 AndAlso InStr(Entry, ",") <> 0 Then
                 'If we are dealing with something like 1-5,9, both hyphens and social splits need to be removed
-                ExternalSplit = TextOutput.Split(",") 'First we split the string by commas to remove the social splits
+                ExternalSplit = Entry.Split(",") 'First we split the string by commas to remove the social splits
                 For I = 0 To ExternalSplit.GetUpperBound(0) ' No we go through the entire array, removing each of the elements.
                     If InStr(ExternalSplit(I), "-") <> 0 Then 'If the section of code we are dealing with containe hyphens
                         InternalSplit1 = ExternalSplit(I).Split("-") 'We split that by hyphens
@@ -52,9 +52,9 @@ Partial Public Class Patch
             Else
                 ' This branch has at most one kind of separator, so at most one of the two blocks
                 ' below runs.
-                If InStr(TextOutput, "-") <> 0 Then
+                If InStr(Entry, "-") <> 0 Then
                     ' We check for a hyphen here too
-                    InternalSplit1 = TextOutput.Split("-") 'First we split the string by hyphens
+                    InternalSplit1 = Entry.Split("-") 'First we split the string by hyphens
                     For I = 0 To InternalSplit1.GetUpperBound(0) 'If the entry is a number (The case if it has passed the checks above and is 1-10, but also accounts for entries like - and -1 which could make the application crash
                         If IsNumeric(InternalSplit1(I)) = False Then
                             MsgBox("Invalid entry, please ensure that the entry is a numeric value.") 'Or invalid
@@ -69,8 +69,8 @@ Partial Public Class Patch
                     Next I
                     Delete = True
                 End If
-                If InStr(TextOutput, ",") <> 0 Then
-                    ExternalSplit = TextOutput.Split(",") ' If this passed, we check for social split and take them out too
+                If InStr(Entry, ",") <> 0 Then
+                    ExternalSplit = Entry.Split(",") ' If this passed, we check for social split and take them out too
                     ' An empty piece, as from a trailing comma, fails IsNumeric and rejects the
                     ' whole entry.
                     For I = 0 To ExternalSplit.GetUpperBound(0) ' We check whether the input is 1,2,3, not just 1,
@@ -88,8 +88,8 @@ Partial Public Class Patch
                 ' Delete is set only by the range or list branches, so reaching here with False
                 ' means the entry has no separator at all.
                 If Delete = False Then
-                    If IsNumeric(TextOutput) = True Then 'If we have not checked by now, we just get the final cases that have not been searched for such as a single channel
-                        DelArray.Add(CInt(TextOutput)) 'If it is a numeric value none of our previous checks will detect it.
+                    If IsNumeric(Entry) = True Then 'If we have not checked by now, we just get the final cases that have not been searched for such as a single channel
+                        DelArray.Add(CInt(Entry)) 'If it is a numeric value none of our previous checks will detect it.
                         txtChannel.Text = ""
                     Else
                         ' This path does not exit. DelArray stays empty, and the check after the

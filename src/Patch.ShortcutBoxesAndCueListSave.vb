@@ -227,7 +227,7 @@ Partial Public Class Patch
 
         Dim i As Integer
         Dim Name As String
-        Dim CuequeNumber As Integer
+        Dim CueNumber As Integer
         Dim Time As String
         Dim Data As String
         Dim TempPath As String
@@ -264,7 +264,7 @@ Partial Public Class Patch
         ' ListBox2 its new number and name. Both must start with a three-digit number, so "012
         ' Opening" gives 12. An item shorter than three characters throws.
         For i = 0 To ListBox3.Items.Count - 1
-            CuequeNumber = CInt(ListBox3.Items(i).ToString.Remove(3, ListBox3.Items(i).ToString.Length - 3))
+            CueNumber = CInt(ListBox3.Items(i).ToString.Remove(3, ListBox3.Items(i).ToString.Length - 3))
 
             Nextcue = CInt(ListBox2.Items(i).ToString.Remove(3, ListBox2.Items(i).ToString.Length - 3))
 
@@ -273,11 +273,11 @@ Partial Public Class Patch
 
             ' Each cue carries fifteen channels, stored under the keys Ch1 to Ch15.
             For Ch As Integer = 0 To 14
-                Data = INIAccess.INIRead(FilePathSave, CuequeNumber, "Ch" & Ch + 1)
+                Data = INIAccess.INIRead(FilePathSave, CueNumber, "Ch" & Ch + 1)
                 INIAccess.INIWrite(App_Path() & "CueList.cue", Nextcue, "Ch" & Ch + 1, Data)
             Next
 
-            Time = INIAccess.INIRead(FilePathSave, CuequeNumber, "Time")
+            Time = INIAccess.INIRead(FilePathSave, CueNumber, "Time")
             Name = CueName
 
             INIAccess.INIWrite(App_Path() & "CueList.cue", Nextcue, "Time", Time)
