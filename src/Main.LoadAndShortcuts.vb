@@ -5,12 +5,6 @@ Imports System.Math
 Partial Public Class Main
     Inherits System.Windows.Forms.Form
 
-    'Values
-
-    'Rank Change
-
-    'Keyboard Settings
-
     Private Sub Main_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
 
         ' Shift is cleared before the bLabel check so releasing it always resets bShift, even

@@ -10,12 +10,12 @@ Imports System.Drawing.Drawing2D
 Partial Public Class Main
     Inherits System.Windows.Forms.Form
 
-    Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MasterFader.Click
+    Private Sub MasterFader_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MasterFader.Click
 
     End Sub
 
     'MasterFader.MouseDown event signals that the user has clicked the fader and starts the dragging process
-    Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MasterFader.MouseDown
+    Private Sub MasterFader_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MasterFader.MouseDown
         bclickedMaster = True
         ' YLoc is the grab offset inside the fader, so subtracting it from the cursor's form Y
         ' keeps the same point of the knob under the cursor while dragging. Fader1 shares the same

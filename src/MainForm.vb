@@ -3,11 +3,6 @@ Imports System.Math
 Partial Public Class Main
     Inherits System.Windows.Forms.Form
 
-#Region " Global Variables "
-
-#End Region
-
-
 #Region " CUE SAVING ROUTINES "
     Public Sub LoadCue(ByVal CueNumber As String)
 

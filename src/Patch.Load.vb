@@ -1,9 +1,6 @@
 Partial Public Class Patch
     Inherits System.Windows.Forms.Form
 
-#Region " Variables "
-#End Region
-
     ''' <summary>
     ''' Shows the key assignments, then reads every submaster's channels and levels. It builds the
     ''' shared-channel tables and sizes Main's per-channel lists to match. Last it loads the print
