@@ -426,7 +426,9 @@ Partial Public Class Main
         KeyNo.ForeColor = Color.White
     End Sub
     Private Function CheckNextCue(ByVal CueRef As String) As String
-        ' CInt throws on an empty or non-numeric string.
+        ' No cue (an empty string) returns itself, as the last cue does. CInt throws on a
+        ' non-numeric string.
+        If CueRef = "" Then Return CueRef
         Dim intCueRef As Int32 = CInt(CueRef)
         ' ArrCues holds boxed Int32 values, so the lookup must use an Int32, because a string
         ' would never match. A number not in the list gives -1, so a non-empty list returns its

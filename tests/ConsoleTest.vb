@@ -238,6 +238,18 @@ Public Class ConsoleTest
                                   Assert.Equal("3", Main.StatusCQ.Text)
                                   Assert.Equal("40", Main.Status1.Text)
                               End Sub)
+        ' With no cue current (the only cue deleted), Black blacks out and, pressed again, stays on Black.
+        Run(Settings(), Cue("1", 2, "", "80"), Sub()
+                                                  Dim Main = Ready()
+                                                  Click(Main.KeyDelete, Main.Key1, Main.KeyEnter, Main.KeyYes)
+                                                  Click(Main.KeyBlack)
+                                                  Assert.True(Faded(Main))
+                                                  Assert.Equal("00", Main.Status1.Text)
+                                                  Assert.True(WaitFor(Function() Frame()(0) = 0))
+                                                  Assert.StartsWith("  -Start of Show-  " & vbCrLf & ">Black  " & vbCrLf & "  -End of Show-  " & vbCrLf, Main.StatusSeq.Text)
+                                                  Click(Main.KeyBlack)
+                                                  Assert.Equal("Black", Main.StatusCQ.Text)
+                                              End Sub)
     End Sub
 
     <Fact>
